@@ -146,14 +146,13 @@ Public Class CMUCalFunctions
         SubArray = Result
     End Function
     ''' <summary>
-    ''' Everything before the last backslash, e.g. "C:\Deg\sig_1.wav" gives "C:\Deg". Forward
-    ''' slashes aren't recognised, and a path with no backslash makes Remove throw
-    ''' ArgumentOutOfRangeException.
+    ''' Everything before the last backslash or slash, e.g. "C:\Deg\sig_1.wav" gives "C:\Deg". A
+    ''' path with neither makes Remove throw ArgumentOutOfRangeException.
     ''' </summary>
     Private Function FolderPath(ByVal FilePath As String) As String 'Returns the Folder Path part of the CompletePath
         Dim Position As Integer
 
-        Position = FilePath.LastIndexOf("\"c)
+        Position = FilePath.LastIndexOfAny({"\"c, "/"c})
         FolderPath = FilePath.Remove(Position, FilePath.Length - Position)
     End Function
     ''' <summary>
@@ -2291,8 +2290,8 @@ Skip:
         End If
         SignalName = UPVQuery("MMEMory:LOAD:ARBitrary?")
         ' Strips the directory and the last five characters, the extension and the closing quote,
-        ' e.g. "'D:\Sig\speech.wav'" gives "speech". Without a backslash the leading quote stays.
-        SignalName = SignalName.Substring(SignalName.LastIndexOf("\"c) + 1)
+        ' e.g. "'D:\Sig\speech.wav'" gives "speech". Without a backslash or slash the leading quote stays.
+        SignalName = SignalName.Substring(SignalName.LastIndexOfAny({"\"c, "/"c}) + 1)
         SignalName = SignalName.Remove(SignalName.Length - 5, 5)
         If DegradedDirectory <> String.Empty Then
             Deg = DegradedDirectory + "\" + SignalName + "_"

@@ -247,7 +247,7 @@ Partial Public Class Form1
                             ' check, and No ends it without copying anything further.
                             If FrmRepair.ApplyToAll Then
                                 For Each SourceFile In Directory.GetFiles(ProgramDir & "\Files")
-                                    WorkingDirFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOf("\"c) + 1)
+                                    WorkingDirFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOfAny({"\"c, "/"c}) + 1)
                                     File.Copy(SourceFile, WorkingDirFile, True)
                                 Next
                                 Exit Sub
@@ -267,7 +267,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim TargetFile As String
         Dim i, j As Integer
@@ -307,7 +307,7 @@ Partial Public Class Form1
             Directory.CreateDirectory(WorkingDir)
             'Copy Files to working directory
             For Each SourceFile In Directory.GetFiles(ProgramDir & "\Files")
-                TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOf("\"c) + 1)
+                TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOfAny({"\"c, "/"c}) + 1)
                 File.Copy(SourceFile, TargetFile)
             Next
             WriteVersionFile()
@@ -323,7 +323,7 @@ Partial Public Class Form1
                     If Directory.Exists(ProgramDir & "\Files") Then
                         'Copy Files
                         For Each SourceFile In Directory.GetFiles(ProgramDir & "\Files")
-                            TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOf("\"c) + 1)
+                            TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOfAny({"\"c, "/"c}) + 1)
                             ' Accepting the update overwrites every working file with the
                             ' program's copy.
                             File.Copy(SourceFile, TargetFile, True)
@@ -337,7 +337,7 @@ Partial Public Class Form1
                     If Directory.Exists(ProgramDir & "\Files") Then
                         'Copy Files
                         For Each SourceFile In Directory.GetFiles(ProgramDir & "\Files")
-                            TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOf("\"c) + 1)
+                            TargetFile = WorkingDir & "\" & SourceFile.Substring(SourceFile.LastIndexOfAny({"\"c, "/"c}) + 1)
                             If Not File.Exists(TargetFile) Then
                                 File.Copy(SourceFile, TargetFile)
                             End If
@@ -397,7 +397,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         If Not CloseImmediately Then
 
@@ -520,7 +520,7 @@ Partial Public Class Form1
                     End If
                     ' CalibDir keeps the folder of the chosen file, e.g. "C:\Cal\a.ccl" gives
                     ' "C:\Cal". This also happens when the file could not be loaded.
-                    CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 End If
             End With
         Catch ex
@@ -550,7 +550,7 @@ Partial Public Class Form1
                     ' An empty filter file writes only three lines.
                     StoreCalFile(.FileName, MobileInCalValue(Channel - 1), "mobile_in", String.Empty)
                     TextBoxes(Channel - 1).Text = .FileName
-                    CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 Else
                     ' Without a saved file the file box is cleared, so the shown value is not tied
                     ' to an older file.
@@ -587,7 +587,7 @@ Partial Public Class Form1
                         TextBoxes(Channel - 1).Text = .FileName
                         ValueBoxes(Channel - 1).Text = (1000 * MobileOutCalValue(Channel - 1)).ToString("#.## mV")
                     End If
-                    CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 End If
             End With
         Catch ex
@@ -615,7 +615,7 @@ Partial Public Class Form1
                 If .ShowDialog() = DialogResult.OK Then
                     StoreCalFile(.FileName, MobileOutCalValue(Channel - 1), "mobile_out")
                     TextBoxes(Channel - 1).Text = .FileName
-                    CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 Else
                     MobileOutCalFileTextBox1.Text = ""
                 End If
@@ -647,7 +647,7 @@ Partial Public Class Form1
                 WavFileTextBox1.Text = .FileName
                 ' Both wav file boxes always show the same file.
                 WavFileTextBox2.Text = .FileName
-                SignalDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                SignalDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
 
@@ -695,7 +695,7 @@ Partial Public Class Form1
                         If .ShowDialog() = DialogResult.OK Then
                             StoreCalFile(.FileName, MobileOutCalValue(AnalyzerChannel - 1), "mobile_out")
                             MobileOutTextBoxes(AnalyzerChannel - 1).Text = .FileName
-                            CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                            CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                         Else
                             MobileOutCalFileTextBox1.Text = ""
 

@@ -26,6 +26,19 @@ Partial Public Class Form1
     Private _CalibrationDevice(,) As CalibrationData
     Private SetupDir As String
     Private SignalDir As String
+    Private Version As String = "1.0"
+    Private ProgramDir As String
+    Private CloseImmediately As Boolean
+    Private MonitorControl As Boolean
+    Private HasB2 As Boolean
+    Private OldClipboardProfile As String
+    Private PreviousTabPage As TabPage
+    Private SpecialSpeedFactor(2) As Byte
+    Private MOSLimitFile As String
+    Private DelayLimitFile As String
+    Private AnalysisSetupFile As String
+    Private Abort As Boolean
+    Private AcousticCal As AcousticCalFunctions
 
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ToControlCheckBox As System.Windows.Forms.CheckBox

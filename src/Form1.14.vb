@@ -154,8 +154,8 @@ Partial Public Class Form1
             Next
             Data.WriteXml(SaveFile.FileName)
             ' Keep only the folder so the next dialog opens there. For example, "C:\Lists\a.sgn"
-            ' becomes "C:\Lists" by removing everything from the last backslash.
-            SignalListDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOf("\"), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOf("\"))
+            ' becomes "C:\Lists" by removing everything from the last backslash or slash.
+            SignalListDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}))
         End If
         SaveFile = Nothing
     End Sub
@@ -183,7 +183,7 @@ Partial Public Class Form1
                     XMLData.Tables("Signal").Rows.Add(NewRow)
                 Next
                 EnableSignalButtons()
-                SignalListDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+                SignalListDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
             LoadFile = Nothing
         End If
@@ -218,7 +218,7 @@ Partial Public Class Form1
                 XMLData.Tables("Signal").Rows.Add(NewRow)
             Next
             EnableSignalButtons()
-            SignalListDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+            SignalListDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
         End If
         LoadFile = Nothing
     End Sub
@@ -256,7 +256,7 @@ Partial Public Class Form1
                     Data.Tables("Result").Rows.Add(NewRow)
                 Next
                 Data.WriteXml(SaveFile.FileName)
-                ResultDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOf("\"), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOf("\"))
+                ResultDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
             SaveFile = Nothing
         Else
@@ -293,7 +293,7 @@ Partial Public Class Form1
                     Data.Tables("DelayResult").Rows.Add(NewRow)
                 Next
                 Data.WriteXml(SaveFile.FileName)
-                ResultDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOf("\"), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOf("\"))
+                ResultDir = SaveFile.FileName.Remove(SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}), SaveFile.FileName.Length - SaveFile.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
             SaveFile = Nothing
         Else
@@ -333,7 +333,7 @@ Partial Public Class Form1
                     Next i
                     XMLData.Tables("Result").Rows.Add(NewRow)
                 Next
-                ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+                ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
             LoadFile = Nothing
             ' Button states are refreshed even when the file dialog is cancelled.
@@ -370,7 +370,7 @@ Partial Public Class Form1
                     XMLData.Tables("DelayResult").Rows.Add(NewRow)
                 Next
                 EnableDelayResultButtons()
-                ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+                ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
             LoadFile = Nothing
         End If
@@ -415,7 +415,7 @@ Partial Public Class Form1
                 XMLData.Tables("Result").Rows.Add(NewRow)
             Next
             EnableMOSResultButtons()
-            ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+            ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
         End If
         LoadFile = Nothing
     End Sub
@@ -455,7 +455,7 @@ Partial Public Class Form1
                 XMLData.Tables("DelayResult").Rows.Add(NewRow)
             Next
             EnableDelayResultButtons()
-            ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOf("\"), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOf("\"))
+            ResultDir = LoadFile.FileName.Remove(LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}), LoadFile.FileName.Length - LoadFile.FileName.LastIndexOfAny({"\"c, "/"c}))
         End If
         LoadFile = Nothing
     End Sub

@@ -101,7 +101,7 @@ Partial Public Class Form1
                     FileClose(1)
                     ' Keeps the folder of the chosen file for the next dialog, e.g.
                     ' "C:\exp\run.txt" gives "C:\exp". It runs only after a successful export.
-                    ExportDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    ExportDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 End If
             End With
         Catch ex As Exception
@@ -182,7 +182,7 @@ Partial Public Class Form1
                     Next
 
                     FileClose(1)
-                    ExportDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                    ExportDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 End If
             End With
         Catch ex As Exception

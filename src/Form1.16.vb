@@ -479,7 +479,7 @@ Partial Public Class Form1
                         FileClose(4)
                         ' Keeps only the folder of the chosen file, so the next dialog opens
                         ' there. For example, "C:\Cal\Mic1Cal.icl" becomes "C:\Cal".
-                        CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                        CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                         ReadCalibration(.FileName, 1, Channel)
                     End If
                 End With
@@ -543,7 +543,7 @@ Partial Public Class Form1
                         FilePut(4, FreeField)
                         FilePut(4, RefValue)
                         FileClose(4)
-                        CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                        CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                         ReadCalibration(.FileName, 2, Channel)
                     End If
                 End With
@@ -631,7 +631,7 @@ Partial Public Class Form1
                         FilePut(4, UpperFreqUpDown.Value)
                         StringPut(4, SourceEqualFile)
                         FileClose(4)
-                        CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"), .FileName.Length - .FileName.LastIndexOf("\"))
+                        CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                         StoreOK = True
                     End If
                 End With

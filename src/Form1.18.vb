@@ -359,7 +359,7 @@ Partial Public Class Form1
                 RefMic1RadioButton.Checked = True
                 ' The folder of the chosen file, without the trailing backslash, becomes the start
                 ' folder for the next calibration dialog.
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
     End Sub
@@ -378,7 +378,7 @@ Partial Public Class Form1
                 Mic2CalValueTextBox.Text = (1000 * (10 ^ ((_CalibrationDevice(1, 1).CalValue + 93.98) / 20))).ToString("0.00") & " mV/Pa"
                 Mouth1CalibrationButton.Enabled = True
                 Mouth2CalibrationButton.Enabled = True
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
                 RefMic2RadioButton.Enabled = True
                 RefMic2RadioButton.Checked = True
             End If
@@ -401,7 +401,7 @@ Partial Public Class Form1
                 ReadCalibration(Ear1CalFileTextBox.Text, 2, 1)
                 Ear1CalValueTextBox.Text = (1000 * (10 ^ ((_CalibrationDevice(2, 0).CalValue + 93.98) / 20))).ToString("0.00") & " mV/Pa"
                 Ear1CalValueTextBox2.Text = Ear1CalValueTextBox.Text
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
     End Sub
@@ -420,7 +420,7 @@ Partial Public Class Form1
                 ReadCalibration(Ear2CalFileTextBox.Text, 2, 2)
                 Ear2CalValueTextBox.Text = (1000 * (10 ^ ((_CalibrationDevice(2, 1).CalValue + 93.98) / 20))).ToString("0.00") & " mV/Pa"
                 Ear2CalValueTextBox2.Text = Ear2CalValueTextBox.Text
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
     End Sub
@@ -443,7 +443,7 @@ Partial Public Class Form1
                 ' as ".5", and 0 shows no digits at all.
                 Mouth1CalValueTextBox.Text = _CalibrationDevice(0, 0).CalValue.ToString("#.##") & " dBV for 20 uPa"
                 Mouth1CalValueTextBox2.Text = Mouth1CalValueTextBox.Text
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
                 UplinkReferenceAllButton.Enabled = True
                 UplinkReferenceDelayButton.Enabled = True
                 UplinkReferenceListButton.Enabled = True
@@ -466,7 +466,7 @@ Partial Public Class Form1
                 ReadCalibration(Mouth2CalFileTextBox.Text, 0, 2)
                 Mouth2CalValueTextBox.Text = _CalibrationDevice(0, 1).CalValue.ToString("#.##") & " dBV for 20 uPa"
                 Mouth2CalValueTextBox2.Text = Mouth2CalValueTextBox.Text
-                CalibDir = .FileName.Remove(.FileName.LastIndexOf("\"c))
+                CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}))
                 DownlinkReferenceAllButton.Enabled = True
                 DownlinkReferenceDelayButton.Enabled = True
                 DownlinkReferenceListButton.Enabled = True
@@ -532,7 +532,7 @@ Partial Public Class Form1
                 Next
                 ' The folder of the first chosen file becomes the start folder of the next signal
                 ' dialog. All files picked in one dialog share that folder.
-                SignalDir = ReferenceList(0).Remove(ReferenceList(0).LastIndexOf("\"))
+                SignalDir = ReferenceList(0).Remove(ReferenceList(0).LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
         WriteStatus(CompletionCode.Idle)
@@ -629,7 +629,7 @@ Partial Public Class Form1
                     End If
                 Next
                 ' The downlink dialog moves the same SignalDir that the uplink dialog uses.
-                SignalDir = ReferenceList(0).Remove(ReferenceList(0).LastIndexOf("\"))
+                SignalDir = ReferenceList(0).Remove(ReferenceList(0).LastIndexOfAny({"\"c, "/"c}))
             End If
         End With
         WriteStatus(CompletionCode.Idle)

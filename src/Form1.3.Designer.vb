@@ -889,7 +889,6 @@ Partial Public Class Form1
         Me.ResultsDataGrid.Name = "ResultsDataGrid"
         Me.ResultsDataGrid.Size = New System.Drawing.Size(784, 347)
         Me.ResultsDataGrid.TabIndex = 0
-        Me.ResultsDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2, Me.DataGridTableStyle5})
         Me.ToolTip1.SetToolTip(Me.ResultsDataGrid, "List of results")
         '
         'ResultsContextMenu

@@ -90,4 +90,57 @@ Partial Class Form1
     Friend WithEvents Label75 As System.Windows.Forms.Label
     Friend WithEvents DataGridBoolColumn6 As System.Windows.Forms.DataGridBoolColumn
     Friend WithEvents NormalizationGroupBox As System.Windows.Forms.GroupBox
+
+    ' Controls that InitializeComponent creates and the code names.
+    Friend WithEvents ClearAllButton As System.Windows.Forms.Button
+    Friend WithEvents ClearButton As System.Windows.Forms.Button
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents DataGridBoolColumn1 As System.Windows.Forms.DataGridBoolColumn
+    Friend WithEvents DataGridTextBoxColumn1 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn10 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn11 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn2 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn3 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn4 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn5 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn6 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn7 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn8 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn9 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DecoderCalBrowseButton1 As System.Windows.Forms.Button
+    Friend WithEvents DecoderCalFileTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents DecoderCalValueTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents DownlinkIOSpeechCalButton As System.Windows.Forms.Button
+    Friend WithEvents EditDUTButton As System.Windows.Forms.Button
+    Friend WithEvents EncoderCalBrowseButton1 As System.Windows.Forms.Button
+    Friend WithEvents EncoderCalFileTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents EncoderCalValueTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents IncludeDUTCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents MISpeechCalButton As System.Windows.Forms.Button
+    Friend WithEvents MobileInCalBrowseButton1 As System.Windows.Forms.Button
+    Friend WithEvents MobileInCalFileTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents MobileInCalValueTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents MobileOutCalBrowseButton1 As System.Windows.Forms.Button
+    Friend WithEvents MobileOutCalFileTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents MobileOutCalValueTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents NormalizeOnceRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents ReportGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ShowDownlinkInstructionsButton As System.Windows.Forms.Button
+    Friend WithEvents ShowDownlinkSchematicButton As System.Windows.Forms.Button
+    Friend WithEvents ShowUplinkInstructionsButton As System.Windows.Forms.Button
+    Friend WithEvents ShowUplinkSchematicButton As System.Windows.Forms.Button
+    Friend WithEvents StartCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents UplinkIOSpeechCalButton As System.Windows.Forms.Button
+
 End Class

@@ -22,6 +22,41 @@ Partial Public Class Form1
         Application.Run(My.Forms.Form1)
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' Creates the data set, its tables and the measuring objects before InitializeComponent,
+    ''' whose settings already raise handlers that use them (RetriesUpDown sets
+    ''' DelayMeasurement.MaxRetry).
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+        WorkingDir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\NetworkTest"
+        XMLData = New TableCollection
+        SignalList = XMLData.Signal
+        ResultsList = XMLData.Result
+        StatisticsList = XMLData.Statistics
+        DelayResultsList = XMLData.DelayResult
+        DelayStatisticsList = XMLData.DelayStatistics
+        Calib = New CMUCalFunctions
+        DelayMeasurement = New DelayMeasurementFunctions
+        Measurements = New MeasurementFunctions
+        AcousticCal = New AcousticCalFunctions
+        RPT = New UPVReport
+        VolControl = New VolumeControl
+        MobileInCalValue = New Double() {NaN, NaN}
+        MobileOutCalValue = New Double() {NaN, NaN}
+        ReDim _CalibrationDevice(2, 1)
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
 #End Region
 
     'Multimedia Application Related

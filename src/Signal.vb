@@ -78,9 +78,9 @@ Public Class Signal
         'find the file folder path
         Dim PathEndPos As Integer
         Dim mysignalfolder As String
-        PathEndPos = TotalPath.LastIndexOf("\"c)
-        ' Keeps everything before the last backslash, e.g. "C:\sig\tone.wav" gives "C:\sig"; the
-        ' path needs at least one backslash.
+        PathEndPos = TotalPath.LastIndexOfAny({"\"c, "/"c})
+        ' Keeps everything before the last backslash or slash, e.g. "C:\sig\tone.wav" gives "C:\sig";
+        ' the path needs at least one of them.
         mysignalfolder = TotalPath.Remove(PathEndPos, TotalPath.Length - PathEndPos)
         Return mysignalfolder
     End Function
@@ -88,9 +88,9 @@ Public Class Signal
     Private Function FileName(ByVal TotalPath As String) As String
         Dim FileNameStartPos As Integer
         Dim FileNameEndPos As Integer
-        FileNameStartPos = TotalPath.LastIndexOf("\"c)
+        FileNameStartPos = TotalPath.LastIndexOfAny({"\"c, "/"c})
         FileNameEndPos = TotalPath.LastIndexOf("."c)
-        ' Text between the last backslash and the last dot, e.g. "C:\sig\tone.v2.wav" gives
+        ' Text between the last backslash or slash and the last dot, e.g. "C:\sig\tone.v2.wav" gives
         ' "tone.v2".
         Return TotalPath.Substring(FileNameStartPos + 1, FileNameEndPos - FileNameStartPos - 1)
     End Function

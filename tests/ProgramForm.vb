@@ -1,0 +1,43 @@
+Imports System.Reflection
+Imports PELLEVO.NetworkTest
+
+''' <summary>
+''' Creates the program's main form as Sub Main does, with its working folder in a fresh
+''' temporary folder, and reaches the form's private members by name.
+''' </summary>
+Public Module ProgramForm
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>A new Form1 whose Load has run, working in WorkDir (a new temporary folder if Nothing).</summary>
+    Public Function Start(Optional ByVal WorkDir As String = Nothing) As Form1
+        If WorkDir Is Nothing Then WorkDir = NewFolder()
+        Dim Main As New Form1
+        SetField(Main, "WorkingDir", WorkDir)
+        Main.Show()
+        UiThread.Wait(300)
+        Return Main
+    End Function
+
+    Public Function NewFolder() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "nt-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Return Folder
+    End Function
+
+    Public Function GetField(ByVal Target As Object, ByVal Name As String) As Object
+        Return Target.GetType().GetField(Name, Flags).GetValue(Target)
+    End Function
+
+    Public Sub SetField(ByVal Target As Object, ByVal Name As String, ByVal Value As Object)
+        Target.GetType().GetField(Name, Flags).SetValue(Target, Value)
+    End Sub
+
+    Public Function CallMethod(ByVal Target As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
+        Try
+            Return Target.GetType().GetMethod(Name, Flags, Nothing, Args.Select(Function(A) A.GetType()).ToArray(), Nothing).Invoke(Target, Args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+End Module
