@@ -574,19 +574,20 @@ Partial Public Class Form1
                 SignalDir = .SignalFolder
             End If
         End With
+        EnableSignalButtons()
     End Sub
 
     ''' <summary>
-    ''' Row is a position in SignalList.Rows and must be in range. The dialog edits that row in
+    ''' Row is a position in SignalDataView and must be in range. The dialog edits that row in
     ''' place, so nothing is added.
     ''' </summary>
     Private Sub EditSignal(ByVal Row As Integer)
         If XMLData.Tables("Signal").Rows.Count > 0 Then
             Dim EditSignalDialog As New Signal
             With EditSignalDialog
-                .SignalDataRow = SignalList.Rows(Row)
+                .SignalDataRow = SignalDataView(Row).Row
                 .SignalFolder = SignalDir
-                .ItemNo = CInt(SignalList.Rows(Row)("No"))
+                .ItemNo = CInt(SignalDataView(Row)("No"))
                 If .ShowDialog = DialogResult.OK Then
                     SignalDir = .SignalFolder
                 End If
@@ -598,13 +599,14 @@ Partial Public Class Form1
 
     Private Sub DeleteSignal(ByVal Row As Integer)
         If XMLData.Tables("Signal").Rows.Count > 0 Then
-            If MessageBox.Show("Would you like to remove" & ControlChars.CrLf & "'" & SignalList.Rows(Row)("Name") & "'?", Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
-                SignalList.Rows.RemoveAt(Row)
-                ' After a removal, No is rewritten from the table position so it stays 1 to Count
+            If MessageBox.Show("Would you like to remove" & ControlChars.CrLf & "'" & SignalDataView(Row)("Name") & "'?", Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
+                SignalList.Rows.Remove(SignalDataView(Row).Row)
+                ' After a removal, No is rewritten from the view position so it stays 1 to Count
                 ' without gaps. MoveUp and MoveDown rely on these consecutive numbers.
                 For Index As Integer = 0 To SignalList.Rows.Count - 1
-                    SignalList.Rows(Index)("No") = Index + 1
+                    SignalDataView(Index)("No") = Index + 1
                 Next
+                EnableSignalButtons()
             End If
         Else
             MessageBox.Show("Signal list is empty.", "Delete Signal", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -247,7 +247,7 @@ Partial Public Class Form1
         DeleteSignal(SignalDataGrid.CurrentRowIndex)
     End Sub
 
-    Private Sub SignalDataGrid_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SignalDataGrid_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SignalDataGrid.CurrentCellChanged
         ' Up is disabled on the first row and Down on the last, so a move never goes past either
         ' end of SignalList.
         UpButton.Enabled = (SignalDataGrid.CurrentRowIndex > 0)
@@ -346,7 +346,7 @@ Partial Public Class Form1
         ClearButton.Visible = TabControl1.SelectedIndex < 4
     End Sub
 
-    Private Sub AutoGainRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AutoGainRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoGainRadioButton.CheckedChanged
         If AutoGainRadioButton.Checked Then
             ' A connection is opened only for the version check and is closed on both outcomes.
             UPVRemote.InitiateUpx("localhost")
@@ -582,14 +582,14 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ResultsDataGrid_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResultsDataGrid_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResultsDataGrid.CurrentCellChanged
 
         ' Play and Analyze are enabled only while the grid shows the StatisticsResult child table.
         MenuItem27.Enabled = ResultsDataGrid.DataMember = "Statistics.StatisticsResult"
         MenuItem45.Enabled = ResultsDataGrid.DataMember = "Statistics.StatisticsResult"
     End Sub
 
-    Private Sub ResultsDataGrid_Navigate(ByVal sender As Object, ByVal ne As System.Windows.Forms.NavigateEventArgs)
+    Private Sub ResultsDataGrid_Navigate(ByVal sender As Object, ByVal ne As System.Windows.Forms.NavigateEventArgs) Handles ResultsDataGrid.Navigate
         ' In the child StatisticsResult view, list-level actions are disabled. Only Play and
         ' Analyze depend on the current child row.
         If ResultsDataGrid.DataMember = "Statistics.StatisticsResult" Then

@@ -211,6 +211,7 @@ Partial Public Class Form1
                                                   ResultsList, StatisticsList, NewRows)
                 ' Points the results grid at the last statistics row.
                 ResultsDataGrid.CurrentRowIndex = StatisticsList.Rows.Count - 1
+                EnableMOSResultButtons()
                 If ToResultsCheckBox.Checked Then
                     TabControl1.SelectedIndex = 5
                 End If
@@ -354,6 +355,7 @@ Partial Public Class Form1
                         Call SaveSettings()
                     End If
                     ResultsDataGrid.CurrentRowIndex = StatisticsList.Rows.Count - 1
+                    EnableMOSResultButtons()
                 End If
                 Index += 1
             Loop Until Index = SignalDataGrid.DataSource.Count Or Not ErrorFlag
@@ -487,6 +489,7 @@ Partial Public Class Form1
                 ' Points the results grid at the newest statistics row after each signal,
                 ' including one that failed.
                 ResultsDataGrid.CurrentRowIndex = StatisticsList.Rows.Count - 1
+                EnableMOSResultButtons()
                 Index += 1
             Loop Until Index = SignalDataGrid.DataSource.Count Or Not ErrorFlag
             If ErrorFlag Then

@@ -1,13 +1,3 @@
-Public Class VolumeControl
-    Inherits Form
-    Public Event VolumeChanged()
-    Public Event PhoneEnableChanged()
-    Public Event SpeakerEnableChanged()
-    Public Event PlayItAgain()
-    Public Property Volume As Integer
-    Public ReadOnly Property PhoneEnabled As Boolean
-    Public ReadOnly Property SpeakerEnabled As Boolean
-End Class
 Public Class MOSLimitCheck
     Inherits Form
     Public IncludeComment, IncludeDetails, IncludeDUT, IncludeOperator, Preview As Boolean

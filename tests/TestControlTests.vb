@@ -1,0 +1,130 @@
+Imports PELLEVO.NetworkTest
+
+''' <summary>
+''' The "Test Control" tab: the signal list with its buttons and menu, and the MOS runs.
+''' </summary>
+Public Class TestControlTests
+
+    ''' <summary>Writes a mono 48 kHz 16-bit wav of the given length (a 1 kHz tone).</summary>
+    Public Shared Sub MakeWav(ByVal FileName As String, ByVal Seconds As Double)
+        Dim Samples As Integer = CInt(48000 * Seconds)
+        Using Writer As New BinaryWriter(File.Create(FileName))
+            Writer.Write("RIFF".ToCharArray()) : Writer.Write(36 + 2 * Samples) : Writer.Write("WAVEfmt ".ToCharArray())
+            Writer.Write(16) : Writer.Write(CShort(1)) : Writer.Write(CShort(1)) : Writer.Write(48000) : Writer.Write(96000)
+            Writer.Write(CShort(2)) : Writer.Write(CShort(16)) : Writer.Write("data".ToCharArray()) : Writer.Write(2 * Samples)
+            For i As Integer = 0 To Samples - 1
+                Writer.Write(CShort(8000 * Math.Sin(2 * Math.PI * 1000 * i / 48000)))
+            Next
+        End Using
+    End Sub
+
+    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
+    End Function
+
+    ''' <summary>
+    ''' Answers an open or save file dialog as a user does: types FileName into its name box and
+    ''' presses Open or Save. Other dialogs are left to the default answers.
+    ''' </summary>
+    Public Shared Function ChooseFile(ByVal FileName As String) As Func(Of Form, Boolean)
+        Return Function(Dialog As Form)
+                   Dim Controls As List(Of Control) = AllControls(Dialog).ToList()
+                   Dim NameBox As ComboBox = Controls.OfType(Of ComboBox).FirstOrDefault(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
+                   If Not Dialog.GetType().FullName.StartsWith("System.Windows.Forms.CommonDialog") OrElse NameBox Is Nothing Then Return False
+                   NameBox.Text = FileName
+                   Controls.OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>
+    ''' Answers the Signal dialog as a user does: Browse, choose the file, Save. Browse is clicked
+    ''' after the answer returns, so that its file dialog gets answered in turn.
+    ''' </summary>
+    Public Shared Function PickWav(ByVal FileName As String) As Func(Of Form, Boolean)
+        Dim Busy As Boolean = False
+        Dim FileAnswer As Func(Of Form, Boolean) = ChooseFile(FileName)
+        Return Function(Dialog As Form)
+                   Dim SignalDialog As Signal = TryCast(Dialog, Signal)
+                   If SignalDialog Is Nothing Then Return FileAnswer(Dialog)
+                   If Busy Then Return True
+                   Busy = True
+                   SignalDialog.BeginInvoke(Sub()
+                                                SignalDialog.BrowseButton.PerformClick()
+                                                SignalDialog.SaveButton.PerformClick()
+                                            End Sub)
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Adds each wav through the Add button and the Signal dialog.</summary>
+    Public Shared Sub AddSignals(ByVal Main As Form1, ByVal ParamArray FileNames() As String)
+        For Each FileName As String In FileNames
+            UiThread.Answer = PickWav(FileName)
+            Main.AddButton.PerformClick()
+        Next
+        UiThread.Answer = Nothing
+    End Sub
+
+    Private Shared Function Names(ByVal Main As Form1) As String()
+        Return Enumerable.Range(0, Main.SignalDataGrid.BindingContext(Main.SignalDataGrid.DataSource).Count).Select(Function(i) CStr(Main.SignalDataGrid.Item(i, 2))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub AddEnablesButtonsAndEditAndRemoveAfterUpActOnTheMarkedSignal()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim Folder As String = ProgramForm.NewFolder()
+                         Directory.CreateDirectory(Folder)
+                         For Each Name As String In {"alpha", "beta", "gamma"}
+                             MakeWav(Path.Combine(Folder, Name & ".wav"), 0.5)
+                         Next
+                         Main.TabControl1.SelectedTab = Main.TabPage5
+                         Assert.False(Main.EditButton.Enabled)
+                         AddSignals(Main, Path.Combine(Folder, "alpha.wav"))
+                         Assert.True(Main.EditButton.Enabled And Main.RemoveButton.Enabled And Main.MarkedButton.Enabled And Main.SelectedButton.Enabled)
+                         AddSignals(Main, Path.Combine(Folder, "beta.wav"), Path.Combine(Folder, "gamma.wav"))
+                         Assert.Equal({"alpha", "beta", "gamma"}, Names(Main))
+                         Assert.Equal(Folder, CStr(Main.SignalDataGrid.Item(0, 6)))
+
+                         ' gamma moves up to the second place; Edit then opens gamma.
+                         Main.SignalDataGrid.CurrentRowIndex = 2
+                         Main.UpButton.PerformClick()
+                         Assert.Equal({"alpha", "gamma", "beta"}, Names(Main))
+                         Assert.Equal(1, Main.SignalDataGrid.CurrentRowIndex)
+                         Dim Edited As String = Nothing
+                         UiThread.Answer = Function(Dialog As Form)
+                                               Dim SignalDialog As Signal = TryCast(Dialog, Signal)
+                                               If SignalDialog Is Nothing Then
+                       Dim all As New List(Of Control)
+                       Dim q As New Queue(Of Control)(Dialog.Controls.Cast(Of Control))
+                       While q.Count > 0
+                           Dim c = q.Dequeue() : Console.WriteLine(c.GetType().Name & " '" & c.Text & "'")
+                           For Each cc As Control In c.Controls : q.Enqueue(cc) : Next
+                       End While
+                       Return False
+                   End If
+                                               Edited = SignalDialog.NameTextBox.Text
+                                               SignalDialog.LevelNumericUpDown.Value = -7
+                                               SignalDialog.SaveButton.PerformClick()
+                                               Return True
+                                           End Function
+                         Main.EditButton.PerformClick()
+                         Assert.Equal("gamma", Edited)
+                         Assert.Equal(-7.0, CDbl(Main.SignalDataGrid.Item(1, 4)))
+                         Assert.Equal(0.0, CDbl(Main.SignalDataGrid.Item(2, 4)))
+
+                         ' Remove takes gamma away and keeps the others in their order.
+                         UiThread.Answer = Nothing
+                         Main.RemoveButton.PerformClick()
+                         Assert.Equal({"alpha", "beta"}, Names(Main))
+                         Assert.Equal({1, 2}, Enumerable.Range(0, 2).Select(Function(i) CInt(Main.SignalDataGrid.Item(i, 0))).ToArray())
+                         Main.SignalDataGrid.CurrentRowIndex = 0
+                         Main.RemoveButton.PerformClick()
+                         Main.RemoveButton.PerformClick()
+                         Assert.False(Main.EditButton.Enabled Or Main.RemoveButton.Enabled Or Main.MarkedButton.Enabled)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+End Class
