@@ -229,7 +229,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SaveResults()
         Dim SaveFile As SaveFileDialog
-        Dim Data As New ResultStructure
+        Dim Data As New TableCollection
         Dim NewRow As DataRow
         Dim oldRow As DataRow
         Dim i As Integer
@@ -268,7 +268,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SaveDelayResults()
         Dim SaveFile As SaveFileDialog
-        Dim Data As New DelayResultStructure
+        Dim Data As New TableCollection
         Dim NewRow As DataRow
         Dim oldRow As DataRow
         Dim i As Integer
@@ -306,7 +306,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub LoadResults()
         Dim LoadFile As OpenFileDialog
-        Dim Data As New ResultStructure
+        Dim Data As New TableCollection
         Dim NewRow As DataRow
         Dim oldRow As DataRow
         Dim i As Integer
@@ -342,7 +342,7 @@ Partial Public Class Form1
     End Sub
     Private Sub LoadDelayResults()
         Dim LoadFile As OpenFileDialog
-        Dim Data As New DelayResultStructure
+        Dim Data As New TableCollection
         Dim NewRow As DataRow
         Dim oldRow As DataRow
         Dim i As Integer
@@ -421,7 +421,7 @@ Partial Public Class Form1
     End Sub
     Private Sub AppendDelayResults()
         Dim LoadFile As OpenFileDialog
-        Dim Data As New DelayResultStructure
+        Dim Data As New TableCollection
         Dim NewRow As DataRow
         Dim oldRow As DataRow
         Dim i As Integer

@@ -264,14 +264,14 @@ Partial Public Class Form1
         Dim Selection(0) As Integer, DelayWindow As DelayLimitCheck
         Selection(0) = DelayResultDataGrid.CurrentRowIndex
         DelayWindow = New DelayLimitCheck
-        DelayWindow.IncludeComment = IncludeCommentCheckBox.Checked
+        DelayWindow.IncludeComment = DelayCommentCheckBox.Checked
         DelayWindow.CommentText = CommentText
-        DelayWindow.IncludeDetails = IncludeDetailsCheckBox.Checked
-        DelayWindow.IncludeDUT = IncludeDUTCheckBox.Checked
+        DelayWindow.IncludeDetails = DelayDetailsCheckBox.Checked
+        DelayWindow.IncludeDUT = DelayDUTCheckBox.Checked
         DelayWindow.TestObject = TestObject
-        DelayWindow.IncludeOperator = IncludeOperatorCheckBox.Checked
+        DelayWindow.IncludeOperator = DelayOperatorCheckBox.Checked
         DelayWindow.OperatorName = OperatorName
-        DelayWindow.Preview = PreviewCheckBox.Checked
+        DelayWindow.Preview = DelayPreviewCheckBox.Checked
         DelayWindow.DelayLimitFile = DelayLimitFile
         DelayWindow.XMLData = XMLData
         DelayWindow.SelectedIndex = Selection
@@ -293,14 +293,14 @@ Partial Public Class Form1
                 Selection(Counter) = Counter
             Next
             DelayWindow = New DelayLimitCheck
-            DelayWindow.IncludeComment = IncludeCommentCheckBox.Checked
+            DelayWindow.IncludeComment = DelayCommentCheckBox.Checked
             DelayWindow.CommentText = CommentText
-            DelayWindow.IncludeDetails = IncludeDetailsCheckBox.Checked
-            DelayWindow.IncludeDUT = IncludeDUTCheckBox.Checked
+            DelayWindow.IncludeDetails = DelayDetailsCheckBox.Checked
+            DelayWindow.IncludeDUT = DelayDUTCheckBox.Checked
             DelayWindow.TestObject = TestObject
-            DelayWindow.IncludeOperator = IncludeOperatorCheckBox.Checked
+            DelayWindow.IncludeOperator = DelayOperatorCheckBox.Checked
             DelayWindow.OperatorName = OperatorName
-            DelayWindow.Preview = PreviewCheckBox.Checked
+            DelayWindow.Preview = DelayPreviewCheckBox.Checked
             DelayWindow.DelayLimitFile = DelayLimitFile
             DelayWindow.XMLData = XMLData
             DelayWindow.SelectedIndex = Selection
@@ -336,14 +336,14 @@ Partial Public Class Form1
                 End If
             Next
             DelayWindow = New DelayLimitCheck
-            DelayWindow.IncludeComment = IncludeCommentCheckBox.Checked
+            DelayWindow.IncludeComment = DelayCommentCheckBox.Checked
             DelayWindow.CommentText = CommentText
-            DelayWindow.IncludeDetails = IncludeDetailsCheckBox.Checked
-            DelayWindow.IncludeDUT = IncludeDUTCheckBox.Checked
+            DelayWindow.IncludeDetails = DelayDetailsCheckBox.Checked
+            DelayWindow.IncludeDUT = DelayDUTCheckBox.Checked
             DelayWindow.TestObject = TestObject
-            DelayWindow.IncludeOperator = IncludeOperatorCheckBox.Checked
+            DelayWindow.IncludeOperator = DelayOperatorCheckBox.Checked
             DelayWindow.OperatorName = OperatorName
-            DelayWindow.Preview = PreviewCheckBox.Checked
+            DelayWindow.Preview = DelayPreviewCheckBox.Checked
             DelayWindow.DelayLimitFile = DelayLimitFile
             DelayWindow.XMLData = XMLData
             DelayWindow.SelectedIndex = Selection

@@ -308,7 +308,7 @@ Partial Public Class Form1
         EnableMonitorControl(True)
     End Sub
 
-    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearAllButton.Click
         ClearAllResults()
     End Sub
 
@@ -363,11 +363,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearMarkedButton.Click
         ClearMarkedResult()
     End Sub
 
-    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearSelectedButton.Click
         ClearSelectedResults()
     End Sub
 
@@ -382,7 +382,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditDUTButton.Click
         Dim DUTEntry As New DUT
         With DUTEntry
             .DeviceName = TestObject.Name
@@ -398,11 +398,11 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportSelectedButton.Click
         ReportSelected()
     End Sub
 
-    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportAllButton.Click
         ReportAll()
     End Sub
 

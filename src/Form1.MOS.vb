@@ -576,14 +576,14 @@ Partial Public Class Form1
         Dim Index As Integer
         If XMLData.Tables.Item("DelayStatistics").Rows.Count > 0 Then
             ResultsView.Sort = "AverageIdentifier"
-            ' This indexes DelayStatistics by ResultsDataGrid.CurrentRowIndex, so that grid must
+            ' This indexes DelayStatistics by DelayResultDataGrid.CurrentRowIndex, so that grid must
             ' be showing the delay statistics for the right row to be cleared.
-            Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(ResultsDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+            Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
             While Position <> -1
                 ResultsView.Delete(Position)
-                Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(ResultsDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+                Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
             End While
-            XMLData.Tables.Item("DelayStatistics").Rows(ResultsDataGrid.CurrentRowIndex).Delete()
+            XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Delete()
             For Index = 0 To XMLData.Tables.Item("DelayStatistics").Rows.Count - 1
                 XMLData.Tables.Item("DelayStatistics").Rows(Index).Item("No") = Index + 1
             Next

@@ -8,22 +8,6 @@ Public Class VolumeControl
     Public ReadOnly Property PhoneEnabled As Boolean
     Public ReadOnly Property SpeakerEnabled As Boolean
 End Class
-Public Class MOSLimitCheck
-    Inherits Form
-    Public IncludeComment, IncludeDetails, IncludeDUT, IncludeOperator, Preview As Boolean
-    Public CommentText, OperatorName, MOSLimitFile, ExportDirectory As String
-    Public TestObject As Form1.ObjectDescription
-    Public XMLData As TableCollection
-    Public SelectedIndex() As Integer
-End Class
-Public Class DelayLimitCheck
-    Inherits Form
-    Public IncludeComment, IncludeDetails, IncludeDUT, IncludeOperator, Preview As Boolean
-    Public CommentText, OperatorName, DelayLimitFile, ExportDirectory As String
-    Public TestObject As Form1.ObjectDescription
-    Public XMLData As TableCollection
-    Public SelectedIndex() As Integer
-End Class
 Public Class Analysis
     Inherits Form
     Public Sub New(a As String, b As String, c As String, d As Boolean)

@@ -30,13 +30,8 @@ Namespace SELDANOR.UPV.Internal.Printing
             End Set
         End Property
 
-        ''' <summary>When set, the owner draws a footer on each page.</summary>
+        ''' <summary>When set, the owner draws a footer below the bottom margin of each page.</summary>
         Public Property HasFooter() As Boolean
-
-        ''' <summary>The area below the footer line, where a page's footer goes.</summary>
-        Public Function FooterBounds(ByVal e As PrintPageEventArgs) As Rectangle
-            Return New Rectangle(e.MarginBounds.Left, e.MarginBounds.Bottom + 5, e.MarginBounds.Width, e.PageBounds.Height - e.MarginBounds.Bottom - 10)
-        End Function
 
         Public Sub PrintPreview()
             Using Preview As New PrintPreviewDialog
