@@ -30,7 +30,7 @@ Public Module ResultData
             If Column.DataType Is GetType(Long) Then Row(Column) = Seed
             If Column.DataType Is GetType(Double) Then Row(Column) = Seed + 0.25
             If Column.DataType Is GetType(Boolean) Then Row(Column) = False
-            If Column.DataType Is GetType(Date) Then Row(Column) = New Date(2026, 1, 2, 3, 4, Seed)
+            If Column.DataType Is GetType(Date) Then Row(Column) = New Date(2026, 1, 2, 3, Seed \ 60, Seed Mod 60)
             If Column.DataType Is GetType(String) Then Row(Column) = Column.ColumnName & Seed
         Next
         Row("AverageIdentifier") = Id

@@ -1,0 +1,77 @@
+Imports System.Drawing.Printing
+Imports PELLEVO.NetworkTest
+
+Public Class ReportTests
+
+    ''' <summary>
+    ''' Prints the report that Click starts through a preview print controller, answering the
+    ''' comment, operator and print dialogs, and returns the lines of each page as Form1 built them.
+    ''' </summary>
+    Private Shared Function PrintedPages(ByVal Main As Form1, ByVal Click As Action) As List(Of List(Of String))
+        Dim Report As Object = ProgramForm.GetField(Main, "_RPT")
+        Dim Document As PrintDocument = CType(Report.Document, PrintDocument)
+        Dim Pages As New List(Of List(Of String))
+        Dim Collect As PrintPageEventHandler = Sub(sender, e) Pages.Add(New List(Of String)(CType(ProgramForm.GetField(Main, "ReportLines"), List(Of String))))
+        Document.PrintController = New PreviewPrintController
+        AddHandler Document.PrintPage, Collect
+        UiThread.Answer = Function(Dialog As Form)
+                              If TypeOf Dialog Is Comment Then CType(Dialog, Comment).Comment = "Line one" & vbCrLf & "Line two"
+                              If TypeOf Dialog Is TextEntry Then CType(Dialog, TextEntry).Textstring = "Alice"
+                              Return False
+                          End Function
+        Click()
+        RemoveHandler Document.PrintPage, Collect
+        Return Pages
+    End Function
+
+    <Fact>
+    Public Sub ReportAllWithDetailsPrintsEveryRowOperatorAndComment()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Main.TabControl1.SelectedIndex = 5
+                         For Each Id As String In {"A", "B", "C"}
+                             ResultData.AddRows(Main, "Statistics", "Result", Id, 30)
+                         Next
+                         Main.IncludeDetailsCheckBox.Checked = True
+                         Main.IncludeOperatorCheckBox.Checked = True
+                         Main.IncludeCommentCheckBox.Checked = True
+                         Main.PreviewCheckBox.Checked = False
+                         Dim Pages = PrintedPages(Main, Sub() Main.ReportAllButton.PerformClick())
+                         Dim Lines As List(Of String) = Pages.SelectMany(Function(Page) Page).ToList()
+
+                         Assert.True(Pages.Count > 1)
+                         Assert.Contains("Operator: Alice", Lines)
+                         Assert.Equal({"Comment:", "  Line one", "  Line two"}, Lines.SkipWhile(Function(Line) Line <> "Comment:").Take(3))
+                         For Each Row As DataRow In ResultData.Data(Main).Tables("Statistics").Rows
+                             Assert.Single(Lines, Function(Line) Line.Contains(" " & CStr(Row("Signal")) & " "))
+                         Next
+                         For Each Row As DataRow In ResultData.Data(Main).Tables("Result").Rows
+                             Assert.Single(Lines, Function(Line) Line.EndsWith(" " & CStr(Row("DegradedFile"))))
+                         Next
+                         Assert.Equal(0, ProgramForm.GetField(Main, "CurrentRowIndex"))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DelayReportSelectedPrintsOnlyTheSelectedRows()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Main.TabControl1.SelectedIndex = 7
+                         For Each Id As String In {"A", "B", "C"}
+                             ResultData.AddRows(Main, "DelayStatistics", "DelayResult", Id, 2)
+                         Next
+                         ResultData.Data(Main).Tables("DelayStatistics").Rows(1)("Select") = True
+                         Main.DelayDetailsCheckBox.Checked = False
+                         Main.DelayOperatorCheckBox.Checked = False
+                         Main.DelayCommentCheckBox.Checked = False
+                         Main.DelayPreviewCheckBox.Checked = False
+                         Dim Lines = PrintedPages(Main, Sub() Main.DelayReportSelectedButton.PerformClick()).SelectMany(Function(Page) Page).ToList()
+
+                         Assert.Contains(Lines, Function(Line) Line.Contains(" Signal2 "))
+                         Assert.DoesNotContain(Lines, Function(Line) Line.Contains(" Signal1 ") OrElse Line.Contains(" Signal3 ") OrElse Line.Contains("Operator"))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+End Class
