@@ -139,10 +139,17 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' A fixed-pitch font of at most 9 points in which a line of the given number of characters
-    ''' fits the page's width.
+    ''' fits the page's width, as the page's graphics measure it.
     ''' </summary>
     Friend Shared Function ReportFont(ByVal e As PrintPageEventArgs, ByVal Characters As Integer) As Font
-        Return New Font(FontFamily.GenericMonospace, CSng(Math.Min(9, 1.2 * e.MarginBounds.Width / Math.Max(Characters, 1))))
+        Dim Size As Single = 9
+        Dim Width As Single
+
+        Using Probe As New Font(FontFamily.GenericMonospace, Size)
+            Width = e.Graphics.MeasureString(New String("0"c, Characters), Probe).Width
+        End Using
+        If Width > e.MarginBounds.Width Then Size = Size * e.MarginBounds.Width / Width
+        Return New Font(FontFamily.GenericMonospace, Size)
     End Function
 
     Friend Shared Function ReportLineCount(ByVal e As PrintPageEventArgs, ByVal PageFont As Font) As Integer

@@ -68,6 +68,7 @@ Public Class LimitCheck
     Private Sub LimitCheck_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         XMLData.Tables(CheckTable).Clear()
         CheckGrid.DataSource = XMLData.Tables(CheckTable)
+        CheckGrid.Columns("TotalVerdict").DisplayIndex = 0
         FileTextBox.Text = LimitFile
         If LimitFile <> String.Empty AndAlso ReadLimits() Then CheckRows()
     End Sub

@@ -17,8 +17,34 @@ Namespace SELDANOR.UPV.Internal.Printing
         Public ReadOnly Document As New PrintDocument
 
         Public Sub New()
-            AddHandler Document.PrintPage, Sub(sender, e) RaiseEvent PrintPage(Me, e)
+            AddHandler Document.PrintPage, AddressOf DrawPage
             AddHandler Document.EndPrint, Sub(sender, e) RaiseEvent EndPrint()
+        End Sub
+
+        ''' <summary>
+        ''' Lets the owner draw the page. Mono's printer graphics place and size text in points
+        ''' where lines and pages are in hundredths of an inch, so under Mono a printed page is
+        ''' drawn into a picture of 100 dots per inch (one dot a page unit) first, and the picture
+        ''' is printed.
+        ''' </summary>
+        Private Sub DrawPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+            If Type.GetType("Mono.Runtime") Is Nothing OrElse Document.PrintController.IsPreview Then
+                RaiseEvent PrintPage(Me, e)
+                Return
+            End If
+            ' Mono gives the upright page's bounds for a landscape page too.
+            Dim Bounds As Rectangle = e.PageBounds
+            If e.PageSettings.Landscape And Bounds.Width < Bounds.Height Then Bounds = New Rectangle(0, 0, Bounds.Height, Bounds.Width)
+            Using Page As New Bitmap(Bounds.Width, Bounds.Height)
+                Page.SetResolution(100, 100)
+                Using PageGraphics As Graphics = Graphics.FromImage(Page)
+                    PageGraphics.Clear(Color.White)
+                    Dim PageArgs As New PrintPageEventArgs(PageGraphics, e.MarginBounds, Bounds, e.PageSettings)
+                    RaiseEvent PrintPage(Me, PageArgs)
+                    e.HasMorePages = PageArgs.HasMorePages
+                End Using
+                e.Graphics.DrawImage(Page, Bounds)
+            End Using
         End Sub
 
         Public Property Landscape() As Boolean
@@ -34,11 +60,26 @@ Namespace SELDANOR.UPV.Internal.Printing
         Public Property HasFooter() As Boolean
 
         Public Sub PrintPreview()
+            Dim Controller As PrintController = Document.PrintController
+            Dim Paper As PaperSize = Document.DefaultPageSettings.PaperSize
+            Dim WasLandscape As Boolean = Landscape
+            ' Mono's preview draws every page upright, so a landscape page is previewed as an
+            ' upright page of the turned size.
+            If WasLandscape Then
+                Document.DefaultPageSettings.PaperSize = New PaperSize(Paper.PaperName, Paper.Height, Paper.Width)
+                Landscape = False
+            End If
             Using Preview As New PrintPreviewDialog
                 Preview.Document = Document
+                Preview.Bounds = Screen.PrimaryScreen.WorkingArea
                 Preview.WindowState = FormWindowState.Maximized
                 Preview.ShowDialog()
             End Using
+            ' Mono's preview leaves a controller of its own on the document, with which a later
+            ' Print would only preview again.
+            Document.PrintController = Controller
+            Document.DefaultPageSettings.PaperSize = Paper
+            Landscape = WasLandscape
         End Sub
 
         Public Sub PrintDialog()
