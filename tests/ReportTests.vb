@@ -17,6 +17,7 @@ Public Class ReportTests
         UiThread.Answer = Function(Dialog As Form)
                               If TypeOf Dialog Is Comment Then CType(Dialog, Comment).Comment = "Line one" & vbCrLf & "Line two"
                               If TypeOf Dialog Is TextEntry Then CType(Dialog, TextEntry).Textstring = "Alice"
+                              If TypeOf Dialog Is DUT Then CType(Dialog, DUT).DeviceName = "Phone X"
                               Return False
                           End Function
         Click()
@@ -25,7 +26,7 @@ Public Class ReportTests
     End Function
 
     <Fact>
-    Public Sub ReportAllWithDetailsPrintsEveryRowOperatorAndComment()
+    Public Sub ReportAllWithDetailsPrintsEveryRowOperatorDUTAndComment()
         UiThread.Run(Sub()
                          Dim Main As Form1 = ProgramForm.Start()
                          Main.TabControl1.SelectedIndex = 5
@@ -35,12 +36,17 @@ Public Class ReportTests
                          Main.IncludeDetailsCheckBox.Checked = True
                          Main.IncludeOperatorCheckBox.Checked = True
                          Main.IncludeCommentCheckBox.Checked = True
+                         Main.IncludeDUTCheckBox.Checked = True
                          Main.PreviewCheckBox.Checked = False
-                         Dim Pages = PrintedPages(Main, Sub() Main.ReportAllButton.PerformClick())
+                         Dim Pages = PrintedPages(Main, Sub()
+                                                            Main.EditDUTButton.PerformClick()
+                                                            Main.ReportAllButton.PerformClick()
+                                                        End Sub)
                          Dim Lines As List(Of String) = Pages.SelectMany(Function(Page) Page).ToList()
 
                          Assert.True(Pages.Count > 1)
                          Assert.Contains("Operator: Alice", Lines)
+                         Assert.Contains(Lines, Function(Line) Line.StartsWith("DUT: Phone X,"))
                          Assert.Equal({"Comment:", "  Line one", "  Line two"}, Lines.SkipWhile(Function(Line) Line <> "Comment:").Take(3))
                          For Each Row As DataRow In ResultData.Data(Main).Tables("Statistics").Rows
                              Assert.Single(Lines, Function(Line) Line.Contains(" " & CStr(Row("Signal")) & " "))
