@@ -346,20 +346,17 @@ Partial Public Class Form1
                     UpperFreqUpDown.Value = CDec(Val(InputOK))
                     InputOK = LineInput(1)  ' PointCountUpDown.Value
                     PointCountUpDown.Value = CDec(Val(InputOK))
-                    ' Both delay frequency lines are read only to keep the following fields at
-                    ' their positions.
-                    InputOK = LineInput(1)  ' DelayLowerFreqUpDown.Value
-                    InputOK = LineInput(1)  ' DelayUpperFreqUpDown.Value
                     InputOK = LineInput(1)  ' MouthSelectiveCheckBox.Checked
                     MouthSelectiveCheckBox.Checked = (Val(InputOK) = 1)
-                    ' Both lines are applied in turn, so if both are 1 the later assignment
+                    ' Both lines are applied in turn, so if both are 0 the later assignment
                     ' decides the final state.
                     InputOK = LineInput(1)  ' RefMic1RadioButton.Checked
-                    RefMic1RadioButton.Checked = (Val(InputOK) = 1)
+                    RefMic1RadioButton.Checked = (Val(InputOK) = 0)
                     InputOK = LineInput(1)  ' RefMic2RadioButton.Checked
-                    RefMic2RadioButton.Checked = (Val(InputOK) = 1)
+                    RefMic2RadioButton.Checked = (Val(InputOK) = 0)
                     InputOK = LineInput(1)  ' DelayNumericUpDown1.Value
                     DelayNumericUpDown1.Value = CDec(Val(InputOK))
+                    InputOK = LineInput(1)  ' DelayNumericUpDown2.Value
                     DelayNumericUpDown2.Value = CDec(Val(InputOK))
                 End If
 

@@ -59,7 +59,7 @@ Partial Public Class Form1
             For n As Integer = 0 To 1
                 ' A NaN value, meaning no calibration, is stored as an empty line. The line is
                 ' still written so later fields keep their positions.
-                If Not Double.IsNaN(MobileInCalValue(n)) Then
+                If MobileInCalValue(n) < NaN Then
                     PrintLine(2, MobileInCalValue(n).ToString)
                 Else
                     PrintLine(2, "")
@@ -71,7 +71,7 @@ Partial Public Class Form1
             Next
 
             For n As Integer = 0 To 1
-                If Not Double.IsNaN(MobileOutCalValue(n)) Then
+                If MobileOutCalValue(n) < NaN Then
                     PrintLine(2, MobileOutCalValue(n).ToString)
                 Else
                     PrintLine(2, "")
@@ -315,42 +315,42 @@ Partial Public Class Form1
             PrintLine(2, Mouth1CalFileTextBox.Text)
             ' Calibration entries are indexed by kind (0 mouth, 1 mic, 2 ear) and then by channel
             ' (0 or 1). An empty line again stands for NaN.
-            If Not Double.IsNaN(_CalibrationDevice(0, 0).CalValue) Then
+            If _CalibrationDevice(0, 0).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(0, 0).CalValue.ToString)
             Else
                 PrintLine(2, "")
             End If
 
             PrintLine(2, Mouth2CalFileTextBox.Text)
-            If Not Double.IsNaN(_CalibrationDevice(0, 1).CalValue) Then
+            If _CalibrationDevice(0, 1).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(0, 1).CalValue.ToString)
             Else
                 PrintLine(2, "")
             End If
 
             PrintLine(2, Mic1CalFileTextBox.Text)
-            If Not Double.IsNaN(_CalibrationDevice(1, 0).CalValue) Then
+            If _CalibrationDevice(1, 0).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(1, 0).CalValue.ToString)
             Else
                 PrintLine(2, "")
             End If
 
             PrintLine(2, Mic2CalFileTextBox.Text)
-            If Not Double.IsNaN(_CalibrationDevice(1, 1).CalValue) Then
+            If _CalibrationDevice(1, 1).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(1, 1).CalValue.ToString)
             Else
                 PrintLine(2, "")
             End If
 
             PrintLine(2, Ear1CalFileTextBox.Text)
-            If Not Double.IsNaN(_CalibrationDevice(2, 0).CalValue) Then
+            If _CalibrationDevice(2, 0).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(2, 0).CalValue.ToString)
             Else
                 PrintLine(2, "")
             End If
 
             PrintLine(2, Ear2CalFileTextBox.Text)
-            If Not Double.IsNaN(_CalibrationDevice(2, 1).CalValue) Then
+            If _CalibrationDevice(2, 1).CalValue < NaN Then
                 PrintLine(2, _CalibrationDevice(2, 1).CalValue.ToString)
             Else
                 PrintLine(2, "")

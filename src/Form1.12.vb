@@ -411,7 +411,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
 
         Close()
 

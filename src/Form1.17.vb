@@ -117,7 +117,7 @@ Partial Public Class Form1
         BrowseSetup(2, 1, WavFileTextBox2.Text, StartCheckBox.Checked)
     End Sub
 
-    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         If MessageBox.Show("Do you really want to clear all values?", "Clear All Values", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
             ' NaN marks both calibration slots (0 and 1) as unset rather than zero.
             MobileInCalValue(0) = NaN
@@ -320,7 +320,7 @@ Partial Public Class Form1
         ExportResults()
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         ' The monitor is switched off only when all of these hold at once: monitor control is
         ' active, the monitor is on, "keep monitor" is unchecked, and the user is leaving TabPage7
