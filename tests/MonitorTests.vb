@@ -14,16 +14,20 @@ Public Class MonitorTests
         Return Answers
     End Function
 
+    ''' <summary>The speaker listens to the generator's channel as the analyzer reports it (OUTP:CHAN?).</summary>
     <Fact>
     Public Sub MonitorOnSwitchesSpeakerAndSourceAsChosen()
         UiThread.Run(Sub()
                          Dim Main As Form1 = ProgramForm.Start()
+                         UPVRemote.UPVCommand2("OUTP:CHAN CH2")
                          Main.TabControl1.SelectedTab = Main.TabPage7
                          Main.AnalyzerRadioButton.Checked = True
                          Main.GeneratorRadioButton.Checked = True
                          Main.SpeakerCheckBox.Checked = True
                          Main.MonitorOnRadioButton.Checked = True
-                         Assert.Equal({"1", "1", "GEN"}, Ask("AUX:AUDM?", "AUX:SPE?", "AUX:SPE:SOUR?"))
+                         Assert.Equal({"ON", "ON", "GEN", "CH2"}, Ask("AUX:AUDM?", "AUX:SPE?", "AUX:SPE:SOUR?", "AUX:SPE:CHAN?"))
+                         UPVRemote.UPVCommand2("OUTP:CHAN CH1")
+                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub
@@ -36,12 +40,12 @@ Public Class MonitorTests
                          Main.MonitorOnRadioButton.Checked = True
                          Main.KeepMonitorCheckBox.Checked = True
                          Main.TabControl1.SelectedTab = Main.TabPage5
-                         Assert.Equal({"1"}, Ask("AUX:AUDM?"))
+                         Assert.Equal({"ON"}, Ask("AUX:AUDM?"))
                          Assert.False(Main.ClearButton.Visible)
                          Main.TabControl1.SelectedTab = Main.TabPage7
                          Main.KeepMonitorCheckBox.Checked = False
                          Main.TabControl1.SelectedTab = Main.TabPage1
-                         Assert.Equal({"0"}, Ask("AUX:AUDM?"))
+                         Assert.Equal({"OFF"}, Ask("AUX:AUDM?"))
                          Assert.True(Main.MonitorOffRadioButton.Checked)
                          Assert.True(Main.ClearButton.Visible)
                          Main.Close()

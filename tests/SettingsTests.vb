@@ -66,6 +66,7 @@ Public Class SettingsTests
                          Assert.Equal("speech", Table(Main, "Signal").Rows(0)("Name"))
                          Assert.Equal(3.6, Table(Main, "Statistics").Rows(0)("MOSMax"))
                          Assert.Equal(3.5, Table(Main, "Result").Rows.Cast(Of DataRow).Single()("MOS"))
+                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub
