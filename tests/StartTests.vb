@@ -11,6 +11,9 @@ Public Class StartTests
                          Assert.Equal({"Acoustic Calibration", "1 --> 2", "2 --> 1", "Monitor", "Test Control", "Results", "Delay Meas.", "Delay Results"}, Titles)
                          Assert.True(File.Exists(Path.Combine(WorkDir, "Version.Inf")))
                          Assert.True(File.Exists(Path.Combine(WorkDir, "Delay.set")))
+                         ' Start-up asked the analyzer for its options and clipboard profile without an error dialog.
+                         Assert.True(CBool(ProgramForm.GetField(Main, "HasB2")))
+                         Assert.NotEmpty(CStr(ProgramForm.GetField(Main, "OldClipboardProfile")))
                          Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
