@@ -117,7 +117,7 @@ Partial Public Class Form1
         BrowseSetup(2, 1, WavFileTextBox2.Text, StartCheckBox.Checked)
     End Sub
 
-    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         If MessageBox.Show("Do you really want to clear all values?", "Clear All Values", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
             ' NaN marks both calibration slots (0 and 1) as unset rather than zero.
             MobileInCalValue(0) = NaN
@@ -308,7 +308,7 @@ Partial Public Class Form1
         EnableMonitorControl(True)
     End Sub
 
-    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearAllButton.Click
         ClearAllResults()
     End Sub
 
@@ -320,7 +320,7 @@ Partial Public Class Form1
         ExportResults()
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         ' The monitor is switched off only when all of these hold at once: monitor control is
         ' active, the monitor is on, "keep monitor" is unchecked, and the user is leaving TabPage7
@@ -363,11 +363,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearMarkedButton.Click
         ClearMarkedResult()
     End Sub
 
-    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearSelectedButton.Click
         ClearSelectedResults()
     End Sub
 
@@ -382,7 +382,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditDUTButton.Click
         Dim DUTEntry As New DUT
         With DUTEntry
             .DeviceName = TestObject.Name
@@ -398,11 +398,11 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportSelectedButton.Click
         ReportSelected()
     End Sub
 
-    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportAllButton.Click
         ReportAll()
     End Sub
 
