@@ -8,7 +8,7 @@ Public Class DelayMeasurementFunctions
     ''' Sentinel for "no result". DelayResult starts at this value, and callers accept a delay only
     ''' when it is below it. Average returns it for an empty span.
     ''' </summary>
-    Private Const NaN As Double = 3.402823466385E+38
+    Private Const NaN As Double = Single.MaxValue
     ''' <summary>
     ''' WithEvents so the box's break event reaches MeasureBox_BreakMeasurement.
     ''' </summary>
@@ -1110,7 +1110,7 @@ Public Class DelayMeasurementFunctions
             End If
             CompressionFactor = CInt(XArray.Length / 300 - 0.5)
             ' 16384 / 54 rounds to 303 display points, and the loop below fills all of them.
-            ReDim YValues(Math.Round(CInt(PointCount / CompressionFactor)) - 1)
+            ReDim YValues(PointCount \ CompressionFactor - 1)
             ReDim XValues(YValues.Length - 1)
             For i = 0 To YValues.Length - 1
                 YValues(i) = -10 ^ 20
@@ -1474,7 +1474,7 @@ Public Class DelayMeasurementFunctions
                                     If Not Directory.Exists(CurveDirectory) Then
                                         Directory.CreateDirectory(CurveDirectory)
                                     End If
-                                    FileName = CurveDirectory + "\" + DateTime.Now.ToString("yyMMdd-hhmmss") + ".txt"
+                                    FileName = CurveDirectory + "\" + DateTime.Now.ToString("yyMMdd-HHmmss") + ".txt"
                                     NewRow("CrossCorrelationFile") = FileName
                                     If File.Exists(FileName) Then File.Delete(FileName)
                                     FileOpen(1, FileName, OpenMode.Output)

@@ -1,0 +1,138 @@
+Imports System.Globalization
+Imports PELLEVO.NetworkTest
+
+''' <summary>
+''' The "Delay Meas." tab: single measurements and test series against the analyzer stand-in,
+''' whose path delay comes from UPX_PATH_DELAY_MS.
+''' </summary>
+Public Class DelayTests
+
+    ''' <summary>
+    ''' Starts the program with the stand-in's path delay set, makes path 1 --> 2 electrical
+    ''' with entered mobile input and output values (1000 mV, no file saved), and selects the
+    ''' delay signal on the "Delay Meas." tab.
+    ''' </summary>
+    Private Function StartUplink(ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
+        Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", PathDelay)
+        Dim Main As Form1 = ProgramForm.Start()
+        UiThread.Answer = Function(Dialog As Form)
+                              If TypeOf Dialog Is ValueEntry Then
+                                  CType(Dialog, ValueEntry).Value = 1000
+                                  Dialog.DialogResult = DialogResult.OK
+                              Else
+                                  Dialog.DialogResult = DialogResult.Cancel
+                              End If
+                              Return True
+                          End Function
+        Main.TabControl1.SelectedTab = Main.TabPage1
+        Main.Generator1ElectricRadioButton.Checked = True
+        Main.Analyzer2ElectricRadioButton.Checked = True
+        Main.MobileInCalEnterButton1.PerformClick()
+        Main.DecoderCalEnterButton1.PerformClick()
+        UiThread.Answer = Nothing
+        Main.TabControl1.SelectedTab = Main.TabPage8
+        Main.DelaySignalComboBox.SelectedIndex = SignalIndex
+        Return Main
+    End Function
+
+    ''' <summary>The resolution the tab shows, in ms.</summary>
+    Private Function Resolution(ByVal Main As Form1) As Double
+        Return Double.Parse(Main.ResolutionTextBox.Text.Replace(" ms", ""), CultureInfo.InvariantCulture)
+    End Function
+
+    <Fact>
+    Public Sub SingleUplinkMeasurementShowsThePathDelayAndTheCurve()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartUplink("123.4", 0)
+                         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+                         Main.ShowCurvesCheckBox.Checked = True
+                         Main.UplinkDelayButton.PerformClick()
+                         Assert.Empty(UiThread.Messages)
+                         Assert.InRange(Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture), 123.4 - Resolution(Main), 123.4 + Resolution(Main))
+                         Assert.True(Double.Parse(Main.SNTextBox.Text, CultureInfo.InvariantCulture) >= 2)
+                         Assert.True(File.ReadAllLines(Path.Combine(WorkDir, "Curve.txt")).Length > 100)
+                         Assert.NotNull(Main.CrossCorrPictureBox.Image)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TwoRunSeriesStoresRowsStatisticsAndCurvesOfThePathDelay()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartUplink("123.4", 1)
+                         Dim Curves As String = ProgramForm.NewFolder()
+                         Main.DelayUplinkCheckBox.Checked = True
+                         Main.DelayDownlinkCheckBox.Checked = False
+                         Main.DelayRepetitionUpDown.Value = 2
+                         Main.StoreCurvesCheckBox.Checked = True
+                         Main.CurvesFolderTextBox.Text = Curves
+                         Main.DelayRunButton.PerformClick()
+                         Assert.Empty(UiThread.Messages)
+                         Dim Data As TableCollection = CType(ProgramForm.GetField(Main, "XMLData"), TableCollection)
+                         Dim Tolerance As Double = Resolution(Main)
+                         Assert.Equal(2, Data.DelayResult.Rows.Count)
+                         For Each Row As TableCollection.DelayResultRow In Data.DelayResult.Rows
+                             Assert.Equal("CSS_64k_48kHz.wav", Row.Signal)
+                             Assert.InRange(Row.Delay, 123.4 - Tolerance, 123.4 + Tolerance)
+                             ' The curve file is named by the run's time on a 24-hour clock.
+                             Dim Named As Date = Date.ParseExact(Path.GetFileNameWithoutExtension(Row.CrossCorrelationFile), "yyMMdd-HHmmss", CultureInfo.InvariantCulture)
+                             Assert.InRange((Named - Row.Time).TotalSeconds, -1, 10)
+                             Assert.True(File.Exists(Row.CrossCorrelationFile))
+                         Next
+                         Assert.Equal(1, Data.DelayStatistics.Rows.Count)
+                         Assert.InRange(Data.DelayStatistics(0).DelayAverage, 123.4 - Tolerance, 123.4 + Tolerance)
+                         Assert.Equal(2, Data.DelayStatistics(0).GetChildRows("DelayStatisticsDelayResult").Length)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SignalChoiceKeepsItsOwnSpeedFactorAndResolution()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Main.TabControl1.SelectedTab = Main.TabPage8
+                         Main.DelaySignalComboBox.SelectedIndex = 1
+                         Assert.Equal(8D, Main.SpeedFactorUpDown.Value)
+                         Assert.Equal("0.167 ms", Main.ResolutionTextBox.Text)
+                         Main.SpeedFactorUpDown.Value = 12
+                         Main.DelaySignalComboBox.SelectedIndex = 0
+                         Assert.Equal("0.083 ms", Main.ResolutionTextBox.Text)
+                         Main.DelaySignalComboBox.SelectedIndex = 1
+                         Assert.Equal("0.250 ms", Main.ResolutionTextBox.Text)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Lag 0 is never taken, so a path without delay leaves only noise peaks: the S/N lies below
+    ''' the minimum, no delay is shown and the warning comes (the "no result" sentinel must be the
+    ''' same in the form and the delay functions).
+    ''' </summary>
+    <Fact>
+    Public Sub SignalToNoiseBelowMinimumShowsNoDelayAndWarns()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartUplink("0", 0)
+                         Main.UplinkDelayButton.PerformClick()
+                         Assert.Equal(" - - - ", Main.DelayResultTextBox.Text)
+                         Assert.Contains("S/N in delay measurement below specified minimum.", UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Speed factor 14 gives 2057 correlation points, which the display curve does not divide
+    ''' evenly into its groups; the curve must stay within the result.
+    ''' </summary>
+    <Fact>
+    Public Sub SpeedFactorWithUnevenCurveGroupsStillMeasures()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartUplink("123.4", 0)
+                         Main.SpeedFactorUpDown.Value = 14
+                         Main.UplinkDelayButton.PerformClick()
+                         Assert.Empty(UiThread.Messages)
+                         Assert.InRange(Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture), 123.4 - Resolution(Main), 123.4 + Resolution(Main))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+End Class
