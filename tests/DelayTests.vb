@@ -8,11 +8,11 @@ Imports PELLEVO.NetworkTest
 Public Class DelayTests
 
     ''' <summary>
-    ''' Starts the program with the stand-in's path delay set, makes path 1 --> 2 electrical
-    ''' with entered mobile input and output values (1000 mV, no file saved), and selects the
-    ''' delay signal on the "Delay Meas." tab.
+    ''' Starts the program with the stand-in's path delay set, makes path 1 --> 2 (Uplink) or
+    ''' 2 --> 1 electrical with entered mobile input and output values (1000 mV, no file saved),
+    ''' and selects the delay signal on the "Delay Meas." tab.
     ''' </summary>
-    Private Function StartUplink(ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
+    Private Function StartPath(ByVal Uplink As Boolean, ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
         Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", PathDelay)
         Dim Main As Form1 = ProgramForm.Start()
         UiThread.Answer = Function(Dialog As Form)
@@ -24,32 +24,41 @@ Public Class DelayTests
                               End If
                               Return True
                           End Function
-        Main.TabControl1.SelectedTab = Main.TabPage1
-        Main.Generator1ElectricRadioButton.Checked = True
-        Main.Analyzer2ElectricRadioButton.Checked = True
-        Main.MobileInCalEnterButton1.PerformClick()
-        Main.DecoderCalEnterButton1.PerformClick()
+        If Uplink Then
+            Main.TabControl1.SelectedTab = Main.TabPage1
+            Main.Generator1ElectricRadioButton.Checked = True
+            Main.Analyzer2ElectricRadioButton.Checked = True
+            Main.MobileInCalEnterButton1.PerformClick()
+            Main.DecoderCalEnterButton1.PerformClick()
+        Else
+            Main.TabControl1.SelectedTab = Main.TabPage2
+            Main.Generator2ElectricRadioButton.Checked = True
+            Main.Analyzer1ElectricRadioButton.Checked = True
+            Main.EncoderCalEnterButton1.PerformClick()
+            Main.MobileOutCalEnterButton1.PerformClick()
+        End If
         UiThread.Answer = Nothing
         Main.TabControl1.SelectedTab = Main.TabPage8
         Main.DelaySignalComboBox.SelectedIndex = SignalIndex
         Return Main
     End Function
 
-    ''' <summary>The resolution the tab shows, in ms.</summary>
-    Private Function Resolution(ByVal Main As Form1) As Double
-        Return Double.Parse(Main.ResolutionTextBox.Text.Replace(" ms", ""), CultureInfo.InvariantCulture)
-    End Function
+    ''' <summary>Asserts that a delay lies within the resolution the tab shows of the path delay.</summary>
+    Private Sub AssertDelay(ByVal Main As Form1, ByVal Expected As Double, ByVal Measured As Double)
+        Dim Resolution As Double = Double.Parse(Main.ResolutionTextBox.Text.Replace(" ms", ""), CultureInfo.InvariantCulture)
+        Assert.InRange(Measured, Expected - Resolution, Expected + Resolution)
+    End Sub
 
     <Fact>
     Public Sub SingleUplinkMeasurementShowsThePathDelayAndTheCurve()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartUplink("123.4", 0)
+                         Dim Main As Form1 = StartPath(True, "123.4", 0)
                          Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
                          Main.ShowCurvesCheckBox.Checked = True
                          Main.UplinkDelayButton.PerformClick()
                          Assert.Empty(UiThread.Messages)
-                         Assert.InRange(Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture), 123.4 - Resolution(Main), 123.4 + Resolution(Main))
-                         Assert.True(Double.Parse(Main.SNTextBox.Text, CultureInfo.InvariantCulture) >= 2)
+                         AssertDelay(Main, 123.4, Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture))
+                         Assert.True(Double.Parse(Main.SNTextBox.Text, CultureInfo.InvariantCulture) >= Main.MinSNUpDown.Value)
                          Assert.True(File.ReadAllLines(Path.Combine(WorkDir, "Curve.txt")).Length > 100)
                          Assert.NotNull(Main.CrossCorrPictureBox.Image)
                          Main.Close()
@@ -59,28 +68,26 @@ Public Class DelayTests
     <Fact>
     Public Sub TwoRunSeriesStoresRowsStatisticsAndCurvesOfThePathDelay()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartUplink("123.4", 1)
-                         Dim Curves As String = ProgramForm.NewFolder()
+                         Dim Main As Form1 = StartPath(True, "123.4", 1)
                          Main.DelayUplinkCheckBox.Checked = True
                          Main.DelayDownlinkCheckBox.Checked = False
                          Main.DelayRepetitionUpDown.Value = 2
                          Main.StoreCurvesCheckBox.Checked = True
-                         Main.CurvesFolderTextBox.Text = Curves
+                         Main.CurvesFolderTextBox.Text = ProgramForm.NewFolder()
                          Main.DelayRunButton.PerformClick()
                          Assert.Empty(UiThread.Messages)
                          Dim Data As TableCollection = CType(ProgramForm.GetField(Main, "XMLData"), TableCollection)
-                         Dim Tolerance As Double = Resolution(Main)
                          Assert.Equal(2, Data.DelayResult.Rows.Count)
                          For Each Row As TableCollection.DelayResultRow In Data.DelayResult.Rows
                              Assert.Equal("CSS_64k_48kHz.wav", Row.Signal)
-                             Assert.InRange(Row.Delay, 123.4 - Tolerance, 123.4 + Tolerance)
+                             AssertDelay(Main, 123.4, Row.Delay)
                              ' The curve file is named by the run's time on a 24-hour clock.
                              Dim Named As Date = Date.ParseExact(Path.GetFileNameWithoutExtension(Row.CrossCorrelationFile), "yyMMdd-HHmmss", CultureInfo.InvariantCulture)
                              Assert.InRange((Named - Row.Time).TotalSeconds, -1, 10)
                              Assert.True(File.Exists(Row.CrossCorrelationFile))
                          Next
                          Assert.Equal(1, Data.DelayStatistics.Rows.Count)
-                         Assert.InRange(Data.DelayStatistics(0).DelayAverage, 123.4 - Tolerance, 123.4 + Tolerance)
+                         AssertDelay(Main, 123.4, Data.DelayStatistics(0).DelayAverage)
                          Assert.Equal(2, Data.DelayStatistics(0).GetChildRows("DelayStatisticsDelayResult").Length)
                          Main.Close()
                      End Sub)
@@ -111,7 +118,7 @@ Public Class DelayTests
     <Fact>
     Public Sub SignalToNoiseBelowMinimumShowsNoDelayAndWarns()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartUplink("0", 0)
+                         Dim Main As Form1 = StartPath(True, "0", 0)
                          Main.UplinkDelayButton.PerformClick()
                          Assert.Equal(" - - - ", Main.DelayResultTextBox.Text)
                          Assert.Contains("S/N in delay measurement below specified minimum.", UiThread.Messages)
@@ -124,13 +131,13 @@ Public Class DelayTests
     ''' evenly into its groups; the curve must stay within the result.
     ''' </summary>
     <Fact>
-    Public Sub SpeedFactorWithUnevenCurveGroupsStillMeasures()
+    Public Sub DownlinkWithUnevenCurveGroupsStillMeasures()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartUplink("123.4", 0)
+                         Dim Main As Form1 = StartPath(False, "123.4", 0)
                          Main.SpeedFactorUpDown.Value = 14
-                         Main.UplinkDelayButton.PerformClick()
+                         Main.DownlinkDelayButton.PerformClick()
                          Assert.Empty(UiThread.Messages)
-                         Assert.InRange(Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture), 123.4 - Resolution(Main), 123.4 + Resolution(Main))
+                         AssertDelay(Main, 123.4, Double.Parse(Main.DelayResultTextBox.Text, CultureInfo.InvariantCulture))
                          Main.Close()
                      End Sub)
     End Sub
