@@ -6,6 +6,12 @@ Imports PELLEVO.NetworkTest
 ''' whose path delay comes from UPX_PATH_DELAY_MS.
 ''' </summary>
 Public Class DelayTests
+    Implements IDisposable
+
+    ''' <summary>Other tests get the stand-in's default path delay again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", Nothing)
+    End Sub
 
     ''' <summary>
     ''' Starts the program with the stand-in's path delay set, makes path 1 --> 2 (Uplink) or
