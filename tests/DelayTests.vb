@@ -14,35 +14,28 @@ Public Class DelayTests
     End Sub
 
     ''' <summary>
-    ''' Starts the program with the stand-in's path delay set, makes path 1 --> 2 (Uplink) or
-    ''' 2 --> 1 electrical with entered mobile input and output values (1000 mV, no file saved),
-    ''' and selects the delay signal on the "Delay Meas." tab.
+    ''' Starts the program with the stand-in's path delay set, makes both paths electrical with
+    ''' entered mobile input and output values (1000 mV each, no file saved), and selects the
+    ''' delay signal on the "Delay Meas." tab.
     ''' </summary>
-    Private Function StartPath(ByVal Uplink As Boolean, ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
+    Private Function StartPaths(ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
         Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", PathDelay)
         Dim Main As Form1 = ProgramForm.Start()
         UiThread.Answer = Function(Dialog As Form)
-                              If TypeOf Dialog Is ValueEntry Then
-                                  CType(Dialog, ValueEntry).Value = 1000
-                                  Dialog.DialogResult = DialogResult.OK
-                              Else
-                                  Dialog.DialogResult = DialogResult.Cancel
-                              End If
+                              If TypeOf Dialog Is ValueEntry Then CType(Dialog, ValueEntry).Value = 1000
+                              Dialog.DialogResult = If(TypeOf Dialog Is ValueEntry, DialogResult.OK, DialogResult.Cancel)
                               Return True
                           End Function
-        If Uplink Then
-            Main.TabControl1.SelectedTab = Main.TabPage1
-            Main.Generator1ElectricRadioButton.Checked = True
-            Main.Analyzer2ElectricRadioButton.Checked = True
-            Main.MobileInCalEnterButton1.PerformClick()
-            Main.DecoderCalEnterButton1.PerformClick()
-        Else
-            Main.TabControl1.SelectedTab = Main.TabPage2
-            Main.Generator2ElectricRadioButton.Checked = True
-            Main.Analyzer1ElectricRadioButton.Checked = True
-            Main.EncoderCalEnterButton1.PerformClick()
-            Main.MobileOutCalEnterButton1.PerformClick()
-        End If
+        Main.TabControl1.SelectedTab = Main.TabPage1
+        Main.Generator1ElectricRadioButton.Checked = True
+        Main.Analyzer2ElectricRadioButton.Checked = True
+        Main.MobileInCalEnterButton1.PerformClick()
+        Main.DecoderCalEnterButton1.PerformClick()
+        Main.TabControl1.SelectedTab = Main.TabPage2
+        Main.Generator2ElectricRadioButton.Checked = True
+        Main.Analyzer1ElectricRadioButton.Checked = True
+        Main.EncoderCalEnterButton1.PerformClick()
+        Main.MobileOutCalEnterButton1.PerformClick()
         UiThread.Answer = Nothing
         Main.TabControl1.SelectedTab = Main.TabPage8
         Main.DelaySignalComboBox.SelectedIndex = SignalIndex
@@ -58,7 +51,7 @@ Public Class DelayTests
     <Fact>
     Public Sub SingleUplinkMeasurementShowsThePathDelayAndTheCurve()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartPath(True, "123.4", 0)
+                         Dim Main As Form1 = StartPaths("123.4", 0)
                          Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
                          Main.ShowCurvesCheckBox.Checked = True
                          Main.UplinkDelayButton.PerformClick()
@@ -72,18 +65,18 @@ Public Class DelayTests
     End Sub
 
     <Fact>
-    Public Sub TwoRunSeriesStoresRowsStatisticsAndCurvesOfThePathDelay()
+    Public Sub TwoRunSeriesOnBothPathsStoresRowsStatisticsAndCurvesOfThePathDelay()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartPath(True, "123.4", 1)
+                         Dim Main As Form1 = StartPaths("123.4", 1)
                          Main.DelayUplinkCheckBox.Checked = True
-                         Main.DelayDownlinkCheckBox.Checked = False
+                         Main.DelayDownlinkCheckBox.Checked = True
                          Main.DelayRepetitionUpDown.Value = 2
                          Main.StoreCurvesCheckBox.Checked = True
                          Main.CurvesFolderTextBox.Text = ProgramForm.NewFolder()
                          Main.DelayRunButton.PerformClick()
                          Assert.Empty(UiThread.Messages)
                          Dim Data As TableCollection = CType(ProgramForm.GetField(Main, "XMLData"), TableCollection)
-                         Assert.Equal(2, Data.DelayResult.Rows.Count)
+                         Assert.Equal(4, Data.DelayResult.Rows.Count)
                          For Each Row As TableCollection.DelayResultRow In Data.DelayResult.Rows
                              Assert.Equal("CSS_64k_48kHz.wav", Row.Signal)
                              AssertDelay(Main, 123.4, Row.Delay)
@@ -92,9 +85,11 @@ Public Class DelayTests
                              Assert.InRange((Named - Row.Time).TotalSeconds, -1, 10)
                              Assert.True(File.Exists(Row.CrossCorrelationFile))
                          Next
-                         Assert.Equal(1, Data.DelayStatistics.Rows.Count)
-                         AssertDelay(Main, 123.4, Data.DelayStatistics(0).DelayAverage)
-                         Assert.Equal(2, Data.DelayStatistics(0).GetChildRows("DelayStatisticsDelayResult").Length)
+                         Assert.Equal({"1 --> 2", "2 --> 1"}, Data.DelayStatistics.Rows.Cast(Of TableCollection.DelayStatisticsRow).Select(Function(Row) Row.Direction).ToArray())
+                         For Each Row As TableCollection.DelayStatisticsRow In Data.DelayStatistics.Rows
+                             AssertDelay(Main, 123.4, Row.DelayAverage)
+                             Assert.Equal(2, Row.GetChildRows("DelayStatisticsDelayResult").Length)
+                         Next
                          Main.Close()
                      End Sub)
     End Sub
@@ -117,14 +112,14 @@ Public Class DelayTests
     End Sub
 
     ''' <summary>
-    ''' Lag 0 is never taken, so a path without delay leaves only noise peaks: the S/N lies below
-    ''' the minimum, no delay is shown and the warning comes (the "no result" sentinel must be the
-    ''' same in the form and the delay functions).
+    ''' Lag 0 is never taken, so a path without delay leaves only the signal's own side peaks:
+    ''' the S/N lies below the minimum, no delay is shown and the warning comes (the "no result"
+    ''' sentinel must be the same in the form and the delay functions).
     ''' </summary>
     <Fact>
     Public Sub SignalToNoiseBelowMinimumShowsNoDelayAndWarns()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartPath(True, "0", 0)
+                         Dim Main As Form1 = StartPaths("0", 0)
                          Main.UplinkDelayButton.PerformClick()
                          Assert.Equal(" - - - ", Main.DelayResultTextBox.Text)
                          Assert.Contains("S/N in delay measurement below specified minimum.", UiThread.Messages)
@@ -139,7 +134,7 @@ Public Class DelayTests
     <Fact>
     Public Sub DownlinkWithUnevenCurveGroupsStillMeasures()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartPath(False, "123.4", 0)
+                         Dim Main As Form1 = StartPaths("123.4", 0)
                          Main.SpeedFactorUpDown.Value = 14
                          Main.DownlinkDelayButton.PerformClick()
                          Assert.Empty(UiThread.Messages)
