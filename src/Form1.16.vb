@@ -98,6 +98,7 @@ Partial Public Class Form1
         If DelayStatisticsList.Rows.Count > 0 Then
             DelayResultDataGrid.CurrentRowIndex = DelayStatisticsList.Rows.Count - 1
         End If
+        EnableDelayResultButtons()
 
         Delay(100)
         SaveSettings()

@@ -90,6 +90,8 @@ Public Class DelayTests
                              AssertDelay(Main, 123.4, Row.DelayAverage)
                              Assert.Equal(2, Row.GetChildRows("DelayStatisticsDelayResult").Length)
                          Next
+                         ' The Delay Results tab's buttons serve the new rows.
+                         Assert.True(Main.DelayExportButton.Enabled)
                          Main.Close()
                      End Sub)
     End Sub
