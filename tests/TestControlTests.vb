@@ -18,32 +18,14 @@ Public Class TestControlTests
         End Using
     End Sub
 
-    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
-    End Function
-
-    ''' <summary>
-    ''' Answers an open or save file dialog as a user does: types FileName into its name box and
-    ''' presses Open or Save. Other dialogs are left to the default answers.
-    ''' </summary>
-    Public Shared Function ChooseFile(ByVal FileName As String) As Func(Of Form, Boolean)
-        Return Function(Dialog As Form)
-                   Dim Controls As List(Of Control) = AllControls(Dialog).ToList()
-                   Dim NameBox As ComboBox = Controls.OfType(Of ComboBox).FirstOrDefault(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
-                   If Not Dialog.GetType().FullName.StartsWith("System.Windows.Forms.CommonDialog") OrElse NameBox Is Nothing Then Return False
-                   NameBox.Text = FileName
-                   Controls.OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick()
-                   Return True
-               End Function
-    End Function
-
     ''' <summary>
     ''' Answers the Signal dialog as a user does: Browse, choose the file, Save. Browse is clicked
     ''' after the answer returns, so that its file dialog gets answered in turn.
     ''' </summary>
     Public Shared Function PickWav(ByVal FileName As String) As Func(Of Form, Boolean)
         Dim Busy As Boolean = False
-        Dim FileAnswer As Func(Of Form, Boolean) = ChooseFile(FileName)
+        ResultData.AnswerFile(FileName)
+        Dim FileAnswer As Func(Of Form, Boolean) = UiThread.Answer
         Return Function(Dialog As Form)
                    Dim SignalDialog As Signal = TryCast(Dialog, Signal)
                    If SignalDialog Is Nothing Then Return FileAnswer(Dialog)
@@ -64,6 +46,63 @@ Public Class TestControlTests
             Main.AddButton.PerformClick()
         Next
         UiThread.Answer = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program with two signals in the list and the path 1 --> 2 made electrical with
+    ''' entered mobile input and output values, the uplink setup shipped in Files/ chosen, and the
+    ''' current folder set to the working folder, where the analyzer's degraded recording lands.
+    ''' </summary>
+    Public Shared Function StartWithSignals() As Form1
+        Dim Main As Form1 = ProgramForm.Start()
+        Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+        Directory.SetCurrentDirectory(WorkDir)
+        UiThread.Answer = Function(Dialog As Form)
+                              If TypeOf Dialog Is ValueEntry Then CType(Dialog, ValueEntry).Value = 1000
+                              Dialog.DialogResult = If(TypeOf Dialog Is ValueEntry, DialogResult.OK, DialogResult.Cancel)
+                              Return True
+                          End Function
+        Main.TabControl1.SelectedTab = Main.TabPage1
+        Main.Generator1ElectricRadioButton.Checked = True
+        Main.Analyzer2ElectricRadioButton.Checked = True
+        Main.MobileInCalEnterButton1.PerformClick()
+        Main.DecoderCalEnterButton1.PerformClick()
+        Main.UplinkSetupTextBox.Text = Path.Combine(WorkDir, "Uplink_POLQA.set")
+        Main.TabControl1.SelectedTab = Main.TabPage5
+        For Each Name As String In {"alpha", "beta"}
+            MakeWav(Path.Combine(WorkDir, Name & ".wav"), If(Name = "alpha", 3.0, 2.0))
+            AddSignals(Main, Path.Combine(WorkDir, Name & ".wav"))
+        Next
+        Return Main
+    End Function
+
+    <Fact>
+    Public Sub RunAllGivesRowsPerRepetitionTrimmedStatisticsAndAnAverage()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithSignals()
+                         Main.UplinkCheckBox.Checked = True
+                         Main.DownlinkCheckBox.Checked = False
+                         Main.RepetitionNumericUpDown.Value = 3
+                         Main.IgnoreHighestNumericUpDown.Value = 1
+                         Main.IgnoreLowestNumericUpDown.Value = 1
+                         Main.StoreCheckBox.Checked = False
+                         Main.AllButton.PerformClick()
+                         Dim Data As DataSet = ResultData.Data(Main)
+                         Dim Results As DataRow() = Data.Tables("Result").Rows.Cast(Of DataRow).ToArray()
+                         Dim Statistics As DataRow() = Data.Tables("Statistics").Rows.Cast(Of DataRow).ToArray()
+                         Assert.Empty(UiThread.Messages)
+                         Assert.Equal({"alpha", "alpha", "alpha", "beta", "beta", "beta"}, Results.Select(Function(Row) CStr(Row("Signal"))).ToArray())
+                         Assert.Equal({"alpha", "beta", "2 signals average"}, Statistics.Select(Function(Row) CStr(Row("Signal"))).ToArray())
+                         For Each Row As DataRow In Statistics.Take(2)
+                             Dim Scores As Double() = Results.Where(Function(R) R("AverageIdentifier").Equals(Row("AverageIdentifier"))).Select(Function(R) CDbl(R("MOS"))).OrderBy(Function(V) V).ToArray()
+                             Assert.Equal(3, Scores.Length)
+                             Assert.Equal(Scores(1), CDbl(Row("MOSAverage")), 6)
+                             Assert.Equal("1 --> 2", CStr(Row("Direction")))
+                         Next
+                         Assert.Equal((CDbl(Statistics(0)("MOSAverage")) + CDbl(Statistics(1)("MOSAverage"))) / 2, CDbl(Statistics(2)("MOSAverage")), 6)
+                         Assert.True(Main.ExportButton.Enabled And Main.ReportAllButton.Enabled)
+                         Main.Close()
+                     End Sub)
     End Sub
 
     Private Shared Function Names(ByVal Main As Form1) As String()
