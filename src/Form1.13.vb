@@ -36,7 +36,7 @@ Partial Public Class Form1
     Private SpecialSpeedFactor(2) As Byte
     Private MOSLimitFile As String
     Private DelayLimitFile As String
-    Private AnalysisSetupFile As String
+    Private AnalysisSetupFile As String = "Analysis.set"
     Private Abort As Boolean
     Private AcousticCal As AcousticCalFunctions
 

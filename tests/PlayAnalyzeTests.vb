@@ -1,0 +1,70 @@
+Imports PELLEVO.NetworkTest
+
+''' <summary>
+''' The Results tab's "Play Degraded Signal" and "Analyze Degraded Signal" for a result row whose
+''' degraded file a MOS run stored.
+''' </summary>
+Public Class PlayAnalyzeTests
+
+    ''' <summary>
+    ''' Puts a statistics row with two result rows into the data set as a MOS run leaves them, the
+    ''' first result row's degraded file a wav made here, and moves the results grid into that
+    ''' row's result rows, on the first. Mono's DataGrid fails to navigate a grid that is on screen
+    ''' into rows with their own table style ("Result") and cannot raise Navigate, so the grid is
+    ''' navigated before the Results tab is shown and the Navigate handler called as the grid would.
+    ''' </summary>
+    Private Shared Function MoveToResult(ByVal Main As Form1) As String
+        Dim DegradedFile As String = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
+        TestControlTests.MakeWav(DegradedFile, 2.0)
+        ResultData.AddRows(Main, "Statistics", "Result", "A", 2)
+        ResultData.Data(Main).Tables("Result").Rows(0)("DegradedFile") = DegradedFile
+        Assert.False(Main.MenuItem27.Enabled Or Main.MenuItem45.Enabled)
+        Main.ResultsDataGrid.NavigateTo(0, "StatisticsResult")
+        ProgramForm.CallMethod(Main, "ResultsDataGrid_Navigate", Main.ResultsDataGrid, New NavigateEventArgs(True))
+        Return DegradedFile
+    End Function
+
+    <Fact>
+    Public Sub ResultRowEnablesPlayWhichSendsTheFileAndTheVolume()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim DegradedFile As String = MoveToResult(Main)
+                         Assert.True(Main.MenuItem27.Enabled And Main.MenuItem45.Enabled)
+                         Dim Heard As String() = Nothing
+                         UiThread.Answer = Function(Dialog As Form)
+                                               If Not TypeOf Dialog Is VolumeControl Then Return False
+                                               Dialog.Controls.OfType(Of TrackBar).Single().Value = -35
+                                               Dialog.Controls.OfType(Of CheckBox).Single(Function(Box) Box.Text = "Phones").Checked = True
+                                               Heard = {"MMEM:LOAD:ARB?", "AUX:SPE:VOL?", "AUX:PHON?", "AUX:AUDM?"}.Select(Function(Q) UPVRemote.UPVQuery2(Q)).ToArray()
+                                               Dialog.DialogResult = DialogResult.OK
+                                               Return True
+                                           End Function
+                         Main.MenuItem27.PerformClick()
+                         Assert.Equal({"'" & DegradedFile & "'", "-35", "ON", "ON"}, Heard)
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnalyzeShowsTheAnalyzersResultForTheFile()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim DegradedFile As String = MoveToResult(Main)
+                         Dim Shown As String = Nothing
+                         UiThread.Answer = Function(Dialog As Form)
+                                               If Not TypeOf Dialog Is Analysis Then Return False
+                                               Shown = Dialog.Controls.OfType(Of TextBox).Single().Text
+                                               If Shown.Contains("MOS") Then Dialog.DialogResult = DialogResult.OK
+                                               Return True
+                                           End Function
+                         Main.MenuItem45.PerformClick()
+                         Assert.Contains(DegradedFile, Shown)
+                         Dim Score As Double = Val(Shown.Substring(Shown.IndexOf("POLQA MOS: ") + 11))
+                         Assert.InRange(Score, 1.0, 4.75)
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+End Class
