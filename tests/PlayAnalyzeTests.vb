@@ -13,32 +13,40 @@ Public Class PlayAnalyzeTests
     ''' into rows with their own table style ("Result") and cannot raise Navigate, so the grid is
     ''' navigated before the Results tab is shown and the Navigate handler called as the grid would.
     ''' </summary>
-    Private Shared Function MoveToResult(ByVal Main As Form1) As String
-        Dim DegradedFile As String = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
+    Private Shared Function StartAtResult(ByRef DegradedFile As String) As Form1
+        Dim Main As Form1 = ProgramForm.Start()
+        DegradedFile As String = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
         TestControlTests.MakeWav(DegradedFile, 2.0)
         ResultData.AddRows(Main, "Statistics", "Result", "A", 2)
         ResultData.Data(Main).Tables("Result").Rows(0)("DegradedFile") = DegradedFile
         Assert.False(Main.MenuItem27.Enabled Or Main.MenuItem45.Enabled)
         Main.ResultsDataGrid.NavigateTo(0, "StatisticsResult")
         ProgramForm.CallMethod(Main, "ResultsDataGrid_Navigate", Main.ResultsDataGrid, New NavigateEventArgs(True))
-        Return DegradedFile
+        Return Main
     End Function
+
+    ''' <summary>Answers the dialogs of type T with Act, which closes them when done.</summary>
+    Private Shared Sub Answer(Of T As Form)(ByVal Act As Action(Of T))
+        UiThread.Answer = Function(Dialog As Form)
+                              If Not TypeOf Dialog Is T Then Return False
+                              Act(CType(Dialog, T))
+                              Return True
+                          End Function
+    End Sub
 
     <Fact>
     Public Sub ResultRowEnablesPlayWhichSendsTheFileAndTheVolume()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = ProgramForm.Start()
-                         Dim DegradedFile As String = MoveToResult(Main)
+                         Dim DegradedFile As String = Nothing
+                         Dim Main As Form1 = StartAtResult(DegradedFile)
                          Assert.True(Main.MenuItem27.Enabled And Main.MenuItem45.Enabled)
                          Dim Heard As String() = Nothing
-                         UiThread.Answer = Function(Dialog As Form)
-                                               If Not TypeOf Dialog Is VolumeControl Then Return False
-                                               Dialog.Controls.OfType(Of TrackBar).Single().Value = -35
-                                               Dialog.Controls.OfType(Of CheckBox).Single(Function(Box) Box.Text = "Phones").Checked = True
-                                               Heard = {"MMEM:LOAD:ARB?", "AUX:SPE:VOL?", "AUX:PHON?", "AUX:AUDM?"}.Select(Function(Q) UPVRemote.UPVQuery2(Q)).ToArray()
-                                               Dialog.DialogResult = DialogResult.OK
-                                               Return True
-                                           End Function
+                         Answer(Of VolumeControl)(Sub(Dialog)
+                                                      Dialog.Controls.OfType(Of TrackBar).Single().Value = -35
+                                                      Dialog.Controls.OfType(Of CheckBox).Single(Function(Box) Box.Text = "Phones").Checked = True
+                                                      Heard = {"MMEM:LOAD:ARB?", "AUX:SPE:VOL?", "AUX:PHON?", "AUX:AUDM?"}.Select(Function(Q) UPVRemote.UPVQuery2(Q)).ToArray()
+                                                      Dialog.DialogResult = DialogResult.OK
+                                                  End Sub)
                          Main.MenuItem27.PerformClick()
                          Assert.Equal({"'" & DegradedFile & "'", "-35", "ON", "ON"}, Heard)
                          Assert.Empty(UiThread.Messages)
@@ -49,15 +57,13 @@ Public Class PlayAnalyzeTests
     <Fact>
     Public Sub AnalyzeShowsTheAnalyzersResultForTheFile()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = ProgramForm.Start()
-                         Dim DegradedFile As String = MoveToResult(Main)
+                         Dim DegradedFile As String = Nothing
+                         Dim Main As Form1 = StartAtResult(DegradedFile)
                          Dim Shown As String = Nothing
-                         UiThread.Answer = Function(Dialog As Form)
-                                               If Not TypeOf Dialog Is Analysis Then Return False
-                                               Shown = Dialog.Controls.OfType(Of TextBox).Single().Text
-                                               If Shown.Contains("MOS") Then Dialog.DialogResult = DialogResult.OK
-                                               Return True
-                                           End Function
+                         Answer(Of Analysis)(Sub(Dialog)
+                                                 Shown = Dialog.Controls.OfType(Of TextBox).Single().Text
+                                                 If Shown.Contains("MOS") Then Dialog.DialogResult = DialogResult.OK
+                                             End Sub)
                          Main.MenuItem45.PerformClick()
                          Assert.Contains(DegradedFile, Shown)
                          Dim Score As Double = Val(Shown.Substring(Shown.IndexOf("POLQA MOS: ") + 11))

@@ -85,7 +85,8 @@ Public Class TestControlTests
                          Main.RepetitionNumericUpDown.Value = 3
                          Main.IgnoreHighestNumericUpDown.Value = 1
                          Main.IgnoreLowestNumericUpDown.Value = 1
-                         Main.StoreCheckBox.Checked = False
+                         Main.StoreCheckBox.Checked = True
+                         Main.DegradedFolderTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Degraded")
                          Main.AllButton.PerformClick()
                          Dim Data As DataSet = ResultData.Data(Main)
                          Dim Results As DataRow() = Data.Tables("Result").Rows.Cast(Of DataRow).ToArray()
@@ -101,6 +102,8 @@ Public Class TestControlTests
                          Next
                          Assert.Equal((CDbl(Statistics(0)("MOSAverage")) + CDbl(Statistics(1)("MOSAverage"))) / 2, CDbl(Statistics(2)("MOSAverage")), 6)
                          Assert.True(Main.ExportButton.Enabled And Main.ReportAllButton.Enabled)
+                         Assert.True(File.Exists(Path.Combine(Main.DegradedFolderTextBox.Text, "beta_3.wav")))
+                         Assert.Equal(Path.Combine(Main.DegradedFolderTextBox.Text, "beta_3.wav"), CStr(Results(5)("DegradedFile")).Replace("\", "/"))
                          Main.Close()
                      End Sub)
     End Sub
@@ -134,15 +137,7 @@ Public Class TestControlTests
                          Dim Edited As String = Nothing
                          UiThread.Answer = Function(Dialog As Form)
                                                Dim SignalDialog As Signal = TryCast(Dialog, Signal)
-                                               If SignalDialog Is Nothing Then
-                       Dim all As New List(Of Control)
-                       Dim q As New Queue(Of Control)(Dialog.Controls.Cast(Of Control))
-                       While q.Count > 0
-                           Dim c = q.Dequeue() : Console.WriteLine(c.GetType().Name & " '" & c.Text & "'")
-                           For Each cc As Control In c.Controls : q.Enqueue(cc) : Next
-                       End While
-                       Return False
-                   End If
+                                               If SignalDialog Is Nothing Then Return False
                                                Edited = SignalDialog.NameTextBox.Text
                                                SignalDialog.LevelNumericUpDown.Value = -7
                                                SignalDialog.SaveButton.PerformClick()
