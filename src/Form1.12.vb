@@ -617,7 +617,7 @@ Partial Public Class Form1
                     TextBoxes(Channel - 1).Text = .FileName
                     CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                 Else
-                    MobileOutCalFileTextBox1.Text = ""
+                    TextBoxes(Channel - 1).Text = ""
                 End If
             End With
         End If
@@ -667,17 +667,17 @@ Partial Public Class Form1
         AcousticRadioButtons = New RadioButton() {Generator1AcousticRadioButton, Generator2AcousticRadioButton}
         AnalyzerRadioButtons = New RadioButton() {Analyzer1AcousticRadioButton, Analyzer2AcousticRadioButton}
 
-        If AcousticRadioButtons(OppositeChannel).Checked Then
+        If AcousticRadioButtons(OppositeChannel - 1).Checked Then
         Else
             ' The measurement needs the mobile input calibration value of the opposite channel;
             ' without it the user is told instead.
-            If MobileInCalValue(OppositeChannel) < NaN Then
+            If MobileInCalValue(OppositeChannel - 1) < NaN Then
 
                 ' Clearing the error info first makes UPVError reflect only this calibration run,
                 ' and the connection is closed before it is checked.
                 UPVRemote.ResetUPVErrorInfo()
                 UPVRemote.InitiateUpx("localhost")
-                LocalCalValue = Calib.MobileOutputCal(WorkingDir & "\DownlinkCal.set", MobileInCalValue(OppositeChannel))
+                LocalCalValue = Calib.MobileOutputCal(WorkingDir & "\DownlinkCal.set", MobileInCalValue(OppositeChannel - 1))
                 UPVRemote.CloseUpx()
                 If UPVRemote.UPVError Then
                     Exit Sub

@@ -56,6 +56,7 @@ Partial Public Class Form1
         Dim EarAcoustic(1) As RadioButton
         Dim AcousticDataNumericUpDown(1) As NumericUpDown
         Dim SetupNumericUpDown(1) As NumericUpDown
+        Dim SetupFileTextBox() As TextBox = {UplinkSetupTextBox, DownlinkSetupTextBox}
         Dim ErrorSegment As String = "Load Setup for " & GeneratorChannel.ToString & " --> " & AnalyzerChannel.ToString
         Dim TextBuffer As String
         Dim EarCalFactor_V_PA As String
@@ -157,7 +158,7 @@ Partial Public Class Form1
             If LoadResult = True Then
                 UPVRemote.ResetUPVErrorInfo()
                 UPVRemote.InitiateUpx("localhost")
-                Calib.LoadSetupAcoustic(UplinkSetupTextBox.Text, RefSignalName, SignalFile, GeneratorChannel, AnalyzerChannel, _
+                Calib.LoadSetupAcoustic(SetupFileTextBox(GeneratorChannel - 1).Text, RefSignalName, SignalFile, GeneratorChannel, AnalyzerChannel, _
                                         _CalibrationDevice(0, GeneratorChannel - 1), QueveResampleCompLevel, EarCalFactor_inV_PA, EarCalFactor_V_PA, _
                                         PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(AnalyzerChannel - 1).Value))
                 ' On an analyzer error the connection is closed before leaving. Every path after
@@ -222,13 +223,13 @@ Partial Public Class Form1
             End If
 
             If LoadResult = True Then
-                ' The electrical path requires the uplink setup file to exist before it connects.
-                If File.Exists(UplinkSetupTextBox.Text) = True Then
+                ' The electrical path requires the setup file to exist before it connects.
+                If File.Exists(SetupFileTextBox(GeneratorChannel - 1).Text) = True Then
                     UPVRemote.ResetUPVErrorInfo()
                     UPVRemote.InitiateUpx("localhost")
                     StartSetuppage = Calib.LoadSetup(GeneratorChannel, AnalyzerChannel, _
-                                            MobileInCalValue(GeneratorChannel - 1), EarCalFactor_inV_PA, UplinkSetupTextBox.Text, _
-                                            WavFileTextBox1.Text, CDbl(dBFSUpDown1.Value), String.Empty, EarCalFactor_V_PA, False, _
+                                            MobileInCalValue(GeneratorChannel - 1), EarCalFactor_inV_PA, SetupFileTextBox(GeneratorChannel - 1).Text, _
+                                            SignalFile, QueveResampleCompLevel, String.Empty, EarCalFactor_V_PA, False, _
                                             PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(AnalyzerChannel - 1).Value))
                     If UPVRemote.UPVError = True Then
                         UPVRemote.CloseUpx()
@@ -242,7 +243,7 @@ Partial Public Class Form1
                     UPVRemote.CloseUpx()
                     LoadSetup = True
                 Else
-                    MessageBox.Show("Setup file" & ControlChars.CrLf & "'" & UplinkSetupTextBox.Text & "'" & ControlChars.CrLf & "does not exist." & ControlChars.CrLf & _
+                    MessageBox.Show("Setup file" & ControlChars.CrLf & "'" & SetupFileTextBox(GeneratorChannel - 1).Text & "'" & ControlChars.CrLf & "does not exist." & ControlChars.CrLf & _
                             "Open existing setup file and re-try!", _
                             "Load Setup", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     LoadSetup = False

@@ -534,7 +534,7 @@ Partial Public Class Form1
                         CalFileControl(Channel - 1).Text = .FileName
                         CalFileControl2(Channel - 1).Text = .FileName
                         FileName = .FileName
-                        _CalibrationDevice(1, Channel - 1).CalValue = RefValue
+                        _CalibrationDevice(2, Channel - 1).CalValue = RefValue
                         ' Same .icl layout as the microphone file. It is reloaded with type 2
                         ' instead of 1.
                         FileOpen(4, FileName, OpenMode.Binary)
@@ -619,7 +619,7 @@ Partial Public Class Form1
                         _CalibrationDevice(0, Channel - 1).EqualizationFileName = SourceEqualFile
 
                         ' The .ocl layout is: header, one byte (1), the value as Double, the 89.3
-                        ' target as Double, the lower and upper frequency as written from the
+                        ' target as Double, the lower and upper frequency as Doubles from the
                         ' UpDown values, then the equalization path. A reader must follow this
                         ' order.
                         FileOpen(4, FileName, OpenMode.Binary)
@@ -627,8 +627,8 @@ Partial Public Class Form1
                         FilePut(4, ResultFile)
                         FilePut(4, RefValue)
                         FilePut(4, 89.3)
-                        FilePut(4, LowerFreqUpDown.Value)
-                        FilePut(4, UpperFreqUpDown.Value)
+                        FilePut(4, CDbl(LowerFreqUpDown.Value))
+                        FilePut(4, CDbl(UpperFreqUpDown.Value))
                         StringPut(4, SourceEqualFile)
                         FileClose(4)
                         CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))

@@ -5,7 +5,7 @@ Partial Public Class Form1
 
 #Region "DefaultProcedures"
 
-    Private Sub ShowDownlinkSchematicButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowDownlinkSchematicButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowDownlinkSchematicButton.Click
         Dim SystemSchematic As String
 
         ' The schematic file name is built as "2-1-", then a/e for the analyzer, then a/e for the
@@ -28,7 +28,7 @@ Partial Public Class Form1
         ShowSchematic("2 --> 1", ProgramDir & "\" & SystemSchematic)
     End Sub
 
-    Private Sub ShowDownlinkInstructionsButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowDownlinkInstructionsButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowDownlinkInstructionsButton.Click
         Dim SystemSchematic As String
 
         ' Same naming as the schematic, but with ".txt". For example, both electrical gives
@@ -52,13 +52,13 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Sub dBFSUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dBFSUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dBFSUpDown1.ValueChanged
         ' A value is written only when the two differ. The echo from the partner handler therefore
         ' stops after one round instead of bouncing between the two controls.
         If dBFSUpDown2.Value <> dBFSUpDown1.Value Then dBFSUpDown2.Value = dBFSUpDown1.Value
     End Sub
 
-    Private Sub dBFSUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dBFSUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dBFSUpDown2.ValueChanged
         ' This mirrors dBFSUpDown1 and carries the same guard against endless mutual updates.
         If dBFSUpDown1.Value <> dBFSUpDown2.Value Then dBFSUpDown1.Value = dBFSUpDown2.Value
     End Sub
@@ -95,8 +95,12 @@ Partial Public Class Form1
         WavFileBrowse()
     End Sub
 
-    Private Sub MobileOutCalButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MobileOutCalButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MobileOutCalButton2.Click
         MobileOutputCalibration(1)
+    End Sub
+
+    Private Sub MobileOutputCalButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MobileOutputCalButton1.Click
+        MobileOutputCalibration(2)
     End Sub
 
     Private Sub UplinkSetupLoadButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UplinkSetupLoadButton.Click
@@ -156,7 +160,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PlaySingleRadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PlaySingleRadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySingleRadioButton1.CheckedChanged
         ' The five PlaySingle buttons always show one shared state. Each write is guarded by an
         ' inequality check, so the cascade of CheckedChanged events settles instead of recursing.
         If PlaySingleRadioButton2.Checked <> PlaySingleRadioButton1.Checked Then PlaySingleRadioButton2.Checked = PlaySingleRadioButton1.Checked
@@ -166,7 +170,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PlaySingleRadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PlaySingleRadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySingleRadioButton2.CheckedChanged
         If PlaySingleRadioButton1.Checked <> PlaySingleRadioButton2.Checked Then PlaySingleRadioButton1.Checked = PlaySingleRadioButton2.Checked
         If PlaySingleRadioButton3.Checked <> PlaySingleRadioButton2.Checked Then PlaySingleRadioButton3.Checked = PlaySingleRadioButton2.Checked
         If PlaySingleRadioButton4.Checked <> PlaySingleRadioButton2.Checked Then PlaySingleRadioButton4.Checked = PlaySingleRadioButton2.Checked
@@ -198,7 +202,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same mirroring scheme as PlaySingle, applied to the five PlayCont buttons.
     ''' </summary>
-    Private Sub PlayContRadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PlayContRadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayContRadioButton1.CheckedChanged
         If PlayContRadioButton2.Checked <> PlayContRadioButton1.Checked Then PlayContRadioButton2.Checked = PlayContRadioButton1.Checked
         If PlayContRadioButton3.Checked <> PlayContRadioButton1.Checked Then PlayContRadioButton3.Checked = PlayContRadioButton1.Checked
         If PlayContRadioButton4.Checked <> PlayContRadioButton1.Checked Then PlayContRadioButton4.Checked = PlayContRadioButton1.Checked
@@ -206,7 +210,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PlayContRadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PlayContRadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayContRadioButton2.CheckedChanged
         If PlayContRadioButton1.Checked <> PlayContRadioButton2.Checked Then PlayContRadioButton1.Checked = PlayContRadioButton2.Checked
         If PlayContRadioButton3.Checked <> PlayContRadioButton2.Checked Then PlayContRadioButton3.Checked = PlayContRadioButton2.Checked
         If PlayContRadioButton4.Checked <> PlayContRadioButton2.Checked Then PlayContRadioButton4.Checked = PlayContRadioButton2.Checked
