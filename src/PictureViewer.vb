@@ -37,7 +37,7 @@ Public Class PictureViewer
             End If
             ' An unreadable image throws here; the empty Catch leaves the window open at its
             ' designer size with no picture.
-            Dim Picture As Image = Image.FromFile(_PictureFile)
+            Dim Picture As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(_PictureFile)))
             ' The form size includes its frame; a 400x300 image gives a 430x340 window.
             Me.Width = Picture.Width + 30
             Me.Height = Picture.Height + 40

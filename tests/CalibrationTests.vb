@@ -1,0 +1,78 @@
+Imports PELLEVO.NetworkTest
+
+''' <summary>
+''' Answers the program's dialogs as a user does: a file dialog gets a path typed into its file
+''' name box and its Open or Save button pressed; a value entry gets a number and OK.
+''' </summary>
+Public Module DialogAnswers
+
+    Public Function Choose(ByVal FileName As String) As Func(Of Form, Boolean)
+        Return Function(Dialog As Form)
+                   Dim Label As Label = Dialog.Controls.OfType(Of Label).FirstOrDefault(Function(L) L.Text = "File name:")
+                   If Label Is Nothing Then Return False
+                   Dialog.Controls.OfType(Of ComboBox).First(Function(C) C.Top = Label.Top OrElse Math.Abs(C.Top - Label.Top) < 8).Text = FileName
+                   Dialog.Controls.OfType(Of Button).First(Function(B) B.Text = "Open" OrElse B.Text = "Save").PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Public Function Enter(ByVal Value As Double) As Func(Of Form, Boolean)
+        Return Function(Dialog As Form)
+                   If Not TypeOf Dialog Is ValueEntry Then Return False
+                   CType(Dialog, ValueEntry).Value = Value
+                   Dialog.DialogResult = DialogResult.OK
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>A file of that name in the form's working folder.</summary>
+    Public Function WorkFile(ByVal Main As Form1, ByVal Name As String) As String
+        Return Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), Name)
+    End Function
+
+    ''' <summary>The entry of the form's calibration table for kind (0 mouth, 1 mic, 2 ear) and channel 1 or 2.</summary>
+    Public Function Calibration(ByVal Main As Form1, ByVal Kind As Integer, ByVal Channel As Integer) As Form1.CalibrationData
+        Return CType(ProgramForm.GetField(Main, "_CalibrationDevice"), Form1.CalibrationData(,))(Kind, Channel - 1)
+    End Function
+
+End Module
+
+Public Class CalibrationTests
+
+    <Fact>
+    Public Sub MicrophoneCalibrationWritesFileThatBrowseReadsBack()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim CalFile As String = WorkFile(Main, "Mic1.icl")
+                         UiThread.Answer = Choose(CalFile)
+                         Main.Mic1CalibrationButton.PerformClick()
+                         Dim Shown As String = Main.Mic1CalValueTextBox.Text
+                         Assert.EndsWith(" mV/Pa", Shown)
+                         Assert.True(File.Exists(CalFile))
+                         Assert.True(Main.Mouth1CalibrationButton.Enabled)
+                         Main.Close()
+
+                         Main = ProgramForm.Start()
+                         UiThread.Answer = Choose(CalFile)
+                         Main.OpenMic1FileButton.PerformClick()
+                         Assert.Equal(Shown, Main.Mic1CalValueTextBox.Text)
+                         Assert.True(Main.RefMic1RadioButton.Checked)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EarCalibrationFillsTheEarRowAndLeavesTheMicrophoneRow()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         UiThread.Answer = Choose(WorkFile(Main, "Ear2.icl"))
+                         Main.Ear2CalibrationButton.PerformClick()
+                         Assert.Equal(WorkFile(Main, "Ear2.icl"), Main.Ear2CalFileTextBox2.Text)
+                         Assert.Equal(Main.Ear2CalValueTextBox.Text, Main.Ear2CalValueTextBox2.Text)
+                         Assert.True(Calibration(Main, 2, 2).CalValue < Single.MaxValue)
+                         Assert.Equal(CDbl(Single.MaxValue), Calibration(Main, 1, 2).CalValue)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+End Class
