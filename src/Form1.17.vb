@@ -121,7 +121,7 @@ Partial Public Class Form1
         BrowseSetup(2, 1, WavFileTextBox2.Text, StartCheckBox.Checked)
     End Sub
 
-    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         If MessageBox.Show("Do you really want to clear all values?", "Clear All Values", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
             ' NaN marks both calibration slots (0 and 1) as unset rather than zero.
             MobileInCalValue(0) = NaN
@@ -312,7 +312,7 @@ Partial Public Class Form1
         EnableMonitorControl(True)
     End Sub
 
-    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearAllButton.Click
         ClearAllResults()
     End Sub
 
@@ -324,7 +324,7 @@ Partial Public Class Form1
         ExportResults()
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         ' The monitor is switched off only when all of these hold at once: monitor control is
         ' active, the monitor is on, "keep monitor" is unchecked, and the user is leaving TabPage7
@@ -367,11 +367,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearMarkedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearMarkedButton.Click
         ClearMarkedResult()
     End Sub
 
-    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearSelectedButton.Click
         ClearSelectedResults()
     End Sub
 
@@ -386,7 +386,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditDUTButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditDUTButton.Click
         Dim DUTEntry As New DUT
         With DUTEntry
             .DeviceName = TestObject.Name
@@ -402,11 +402,11 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportSelectedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportSelectedButton.Click
         ReportSelected()
     End Sub
 
-    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportAllButton.Click
         ReportAll()
     End Sub
 
