@@ -39,24 +39,41 @@ End Module
 
 Public Class CalibrationTests
 
+    ''' <summary>
+    ''' Calibrates microphone 1 and, with it as reference, mouth 1 from their buttons, saving
+    ''' Mic1.icl and Mouth1.ocl in the working folder.
+    ''' </summary>
+    Public Shared Sub CalibrateMouth(ByVal Main As Form1)
+        UiThread.Answer = Choose(WorkFile(Main, "Mic1.icl"))
+        Main.Mic1CalibrationButton.PerformClick()
+        UiThread.Answer = Choose(WorkFile(Main, "Mouth1.ocl"))
+        Main.Mouth1CalibrationButton.PerformClick()
+    End Sub
+
     <Fact>
-    Public Sub MicrophoneCalibrationWritesFileThatBrowseReadsBack()
+    Public Sub MicrophoneAndMouthCalibrationFilesReadBack()
         UiThread.Run(Sub()
                          Dim Main As Form1 = ProgramForm.Start()
-                         Dim CalFile As String = WorkFile(Main, "Mic1.icl")
-                         UiThread.Answer = Choose(CalFile)
-                         Main.Mic1CalibrationButton.PerformClick()
-                         Dim Shown As String = Main.Mic1CalValueTextBox.Text
-                         Assert.EndsWith(" mV/Pa", Shown)
-                         Assert.True(File.Exists(CalFile))
-                         Assert.True(Main.Mouth1CalibrationButton.Enabled)
+                         Main.LowerFreqUpDown.Value = 200.5D
+                         Main.UpperFreqUpDown.Value = 5000D
+                         CalibrateMouth(Main)
+                         Dim Mic As String = Main.Mic1CalValueTextBox.Text, Mouth As String = Main.Mouth1CalValueTextBox.Text
+                         Assert.EndsWith(" dBV for 20 uPa", Mouth)
+                         Assert.True(Main.UplinkReferenceSelectButton.Enabled)
+                         Dim Folder As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
                          Main.Close()
 
-                         Main = ProgramForm.Start()
-                         UiThread.Answer = Choose(CalFile)
+                         Main = ProgramForm.Start(Folder)
+                         UiThread.Answer = Choose(WorkFile(Main, "Mic1.icl"))
                          Main.OpenMic1FileButton.PerformClick()
-                         Assert.Equal(Shown, Main.Mic1CalValueTextBox.Text)
-                         Assert.True(Main.RefMic1RadioButton.Checked)
+                         Assert.Equal(Mic, Main.Mic1CalValueTextBox.Text)
+                         Assert.True(Main.Mouth1CalibrationButton.Enabled)
+                         UiThread.Answer = Choose(WorkFile(Main, "Mouth1.ocl"))
+                         Main.OpenMouth1FileButton.PerformClick()
+                         Assert.Equal(Mouth, Main.Mouth1CalValueTextBox.Text)
+                         Assert.Equal(200.5, Calibration(Main, 0, 1).CalLowerFrequency)
+                         Assert.Equal(5000.0, Calibration(Main, 0, 1).CalUpperFrequency)
+                         Assert.True(File.Exists(Calibration(Main, 0, 1).EqualizationFileName))
                          Main.Close()
                      End Sub)
     End Sub
