@@ -2,6 +2,62 @@ Imports PELLEVO.NetworkTest
 
 Public Class UplinkDownlinkTests
 
+    ''' <summary>
+    ''' On the tab "2 --> 1": generator 2 and analyzer 1 electrical, and the encoder constant entered
+    ''' as 500 mV, its file not saved.
+    ''' </summary>
+    Private Shared Sub ElectricDownlink(ByVal Main As Form1)
+        Main.TabControl1.SelectedTab = Main.TabPage2
+        Main.Generator2ElectricRadioButton.Checked = True
+        Main.Analyzer1ElectricRadioButton.Checked = True
+        UiThread.Answer = AddressOf EnterAndCancel
+        Main.EncoderCalEnterButton1.PerformClick()
+    End Sub
+
+    ''' <summary>Enters 500 in a value entry and cancels any other dialog.</summary>
+    Private Shared Function EnterAndCancel(ByVal Dialog As Form) As Boolean
+        If Not Enter(500)(Dialog) Then Dialog.DialogResult = DialogResult.Cancel
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub MobileOutputCalibrationOnChannelOneGivesValueAndFile()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         ElectricDownlink(Main)
+                         UiThread.Answer = Choose(WorkFile(Main, "Out1.ccl"))
+                         Main.MobileOutCalButton2.PerformClick()
+                         Dim Value As Double = Val(Main.MobileOutCalValueTextBox1.Text)
+                         Assert.True(Value > 0)
+                         Assert.Equal({"UPV_1GA50_CAL", "mobile_out"}, File.ReadAllLines(WorkFile(Main, "Out1.ccl")).Take(2))
+                         Assert.Equal(Value, 1000 * Val(File.ReadAllLines(WorkFile(Main, "Out1.ccl"))(2)), 1)
+                         Assert.Equal(WorkFile(Main, "Out1.ccl"), Main.MobileOutCalFileTextBox1.Text)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadingTheDownlinkSetupLoadsItsFileAndLevel()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         ElectricDownlink(Main)
+                         Main.MobileOutCalEnterButton1.PerformClick()
+                         File.WriteAllText(WorkFile(Main, "down.set"), "SENSe:FUNCtion:POLQa:BAND NARRow" & vbCrLf)
+                         File.WriteAllLines(WorkFile(Main, "CSS_32k_48kHz.cal"), {"UPV_1GA62_SCL", "-30", "50"})
+                         Main.UplinkSetupTextBox.Text = WorkFile(Main, "Uplink_POLQA.set")
+                         Main.dBFSUpDown2.Value = -6
+                         UiThread.Answer = Choose(WorkFile(Main, "CSS_32k_48kHz.wav"))
+                         Main.WavFileBrowseButton2.PerformClick()
+                         UiThread.Answer = Choose(WorkFile(Main, "down.set"))
+                         Main.DownlinkSetupBrowseButton.PerformClick()
+                         UPVRemote.InitiateUpx("localhost")
+                         Assert.StartsWith("NARR", UPVRemote.UPVQuery2("SENS:FUNC:POLQ:BAND?"))
+                         Assert.Equal(30 - 22.14 - 6, Val(UPVRemote.UPVQuery2("SOUR:VOLT:TOT?")), 2)
+                         UPVRemote.CloseUpx()
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub EnteredConstantIsBrowsedBackAndCancelClearsOnlyItsOwnBox()
         UiThread.Run(Sub()
