@@ -78,6 +78,42 @@ Public Class CalibrationTests
                      End Sub)
     End Sub
 
+    ''' <summary>Writes a 16-bit mono wav of a 1 kHz sine of the given peak (full scale 1), 48 kHz.</summary>
+    Private Shared Sub WriteTone(ByVal FileName As String, ByVal Peak As Double, ByVal Seconds As Integer)
+        Dim Count As Integer = 48000 * Seconds
+        Using Writer As New BinaryWriter(File.Create(FileName))
+            Writer.Write("RIFF".ToCharArray())
+            Writer.Write(36 + 2 * Count)
+            Writer.Write("WAVEfmt ".ToCharArray())
+            For Each Word As Integer In {16, &H10001, 48000, 96000, &H100002}
+                Writer.Write(Word)
+            Next
+            Writer.Write("data".ToCharArray())
+            Writer.Write(2 * Count)
+            For i As Integer = 0 To Count - 1
+                Writer.Write(CShort(32767 * Peak * Math.Sin(2 * Math.PI * 1000 * i / 48000)))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EqualizingASignalWritesItsActiveLevelAndEqualizedFile()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         CalibrateMouth(Main)
+                         WriteTone(WorkFile(Main, "tone.wav"), 0.1, 3)
+                         UiThread.Answer = Choose(WorkFile(Main, "tone.wav"))
+                         Main.UplinkReferenceSelectButton.PerformClick()
+                         Dim Cal As String() = File.ReadAllLines(WorkFile(Main, "tone.cal"))
+                         Assert.Equal("UPV_1GA62_SCL", Cal(0))
+                         Assert.InRange(Val(Cal(1)), -23.31, -22.71)
+                         Assert.InRange(Val(Cal(2)), 95, 100.5)
+                         Assert.True(File.Exists(WorkFile(Main, "tone_eq1.wav")))
+                         Assert.Equal(Cal(1), File.ReadAllLines(WorkFile(Main, "tone_eq1.cal"))(1))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub EarCalibrationFillsTheEarRowAndLeavesTheMicrophoneRow()
         UiThread.Run(Sub()
