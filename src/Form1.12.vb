@@ -697,7 +697,7 @@ Partial Public Class Form1
                             MobileOutTextBoxes(AnalyzerChannel - 1).Text = .FileName
                             CalibDir = .FileName.Remove(.FileName.LastIndexOfAny({"\"c, "/"c}), .FileName.Length - .FileName.LastIndexOfAny({"\"c, "/"c}))
                         Else
-                            MobileOutCalFileTextBox1.Text = ""
+                            MobileOutTextBoxes(AnalyzerChannel - 1).Text = ""
 
                         End If
                     End With
