@@ -89,7 +89,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Same two-pass scheme as the delay results: collect the selected indexes first, delete them
-    ''' from the highest down, then renumber "No" from 1.
+    ''' from the highest down, then renumber "No" from 1 in the list's order.
     ''' </summary>
     Private Sub ClearSelectedSignals()
         Dim CheckRow As Integer
@@ -110,10 +110,10 @@ Partial Public Class Form1
                 End If
             Next
             For i = DeleteRows.Length - 1 To 0 Step -1
-                XMLData.Tables("Signal").Rows(DeleteRows(i)).Delete()
+                XMLData.Tables("Signal").Rows.RemoveAt(DeleteRows(i))
             Next
             For i = 0 To XMLData.Tables("Signal").Rows.Count - 1
-                XMLData.Tables("Signal").Rows(i)("No") = i + 1
+                SignalDataView(i)("No") = i + 1
             Next i
             EnableSignalButtons()
         Catch ex As Exception
@@ -206,7 +206,7 @@ Partial Public Class Form1
         If LoadFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Data.ReadXml(LoadFile.FileName)
             n = XMLData.Tables("Signal").Rows.Count
-            For Each oldRow In Data.Tables("Signal").Rows
+            For Each oldRow In Data.Tables("Signal").Select("", "No ASC")
                 NewRow = XMLData.Tables("Signal").NewRow()
                 ' n starts at the current row count, so the first appended row gets Count + 1.
                 n = n + 1

@@ -15,7 +15,7 @@ Public Class PlayAnalyzeTests
     ''' </summary>
     Private Shared Function StartAtResult(ByRef DegradedFile As String) As Form1
         Dim Main As Form1 = ProgramForm.Start()
-        DegradedFile As String = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
+        DegradedFile = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
         TestControlTests.MakeWav(DegradedFile, 2.0)
         ResultData.AddRows(Main, "Statistics", "Result", "A", 2)
         ResultData.Data(Main).Tables("Result").Rows(0)("DegradedFile") = DegradedFile

@@ -108,6 +108,60 @@ Public Class TestControlTests
                      End Sub)
     End Sub
 
+    ''' <summary>Starts the program with alpha, beta, gamma in the list and gamma moved up before beta.</summary>
+    Private Shared Function StartWithMovedList(Optional ByVal WorkDir As String = Nothing) As Form1
+        Dim Main As Form1 = ProgramForm.Start(WorkDir)
+        Dim Folder As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+        Main.TabControl1.SelectedTab = Main.TabPage5
+        For Each Name As String In {"alpha", "beta", "gamma"}
+            MakeWav(Path.Combine(Folder, Name & ".wav"), 0.5)
+            AddSignals(Main, Path.Combine(Folder, Name & ".wav"))
+        Next
+        Main.SignalDataGrid.CurrentRowIndex = 2
+        Main.UpButton.PerformClick()
+        Return Main
+    End Function
+
+    <Fact>
+    Public Sub SavedListAppendsAndLoadsInTheListsOrder()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithMovedList()
+                         Dim ListFile As String = Path.Combine(ProgramForm.NewFolder(), "signals.sgn")
+                         Directory.CreateDirectory(Path.GetDirectoryName(ListFile))
+                         ResultData.AnswerFile(ListFile)
+                         Main.MenuItem18.PerformClick()
+                         ResultData.AnswerFile(ListFile)
+                         Main.MenuItem20.PerformClick()
+                         Assert.Equal({"alpha", "gamma", "beta", "alpha", "gamma", "beta"}, Names(Main))
+                         ResultData.AnswerFile(ListFile)
+                         Main.MenuItem19.PerformClick()
+                         Assert.Equal({"alpha", "gamma", "beta"}, Names(Main))
+                         Assert.Equal(Path.GetDirectoryName(ListFile), CStr(ProgramForm.GetField(Main, "SignalListDir")))
+                         Assert.Equal({"Replace all signals currently in the list?"}, UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveSelectedKeepsTheOrderAndWorksOnAListFromTheLastSession()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithMovedList()
+                         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+                         Main.MenuItem22.PerformClick()
+                         Main.SignalDataGrid.Item(0, 1) = True
+                         Main.MenuItem23.PerformClick()
+                         Assert.Equal({"gamma", "beta"}, Names(Main))
+                         Main.Close()
+                         Main = ProgramForm.Start(WorkDir)
+                         Assert.Equal({"gamma", "beta"}, Names(Main))
+                         Main.MenuItem21.PerformClick()
+                         Main.MenuItem23.PerformClick()
+                         Assert.Empty(Names(Main))
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     Private Shared Function Names(ByVal Main As Form1) As String()
         Return Enumerable.Range(0, Main.SignalDataGrid.BindingContext(Main.SignalDataGrid.DataSource).Count).Select(Function(i) CStr(Main.SignalDataGrid.Item(i, 2))).ToArray()
     End Function
