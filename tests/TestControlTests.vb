@@ -108,6 +108,36 @@ Public Class TestControlTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RunMarkedMeasuresTheMarkedSignalAndShowsTheResults()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithSignals()
+                         Main.UplinkCheckBox.Checked = True
+                         Main.RepetitionNumericUpDown.Value = 1
+                         Main.SignalDataGrid.CurrentRowIndex = 1
+                         Main.MarkedButton.PerformClick()
+                         Assert.Equal({"beta"}, ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("Signal"))).ToArray())
+                         Assert.Same(Main.TabPage6, Main.TabControl1.SelectedTab)
+                         Assert.True(Main.ExportButton.Enabled)
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RunSelectedMeasuresOnlySelectedSignals()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithSignals()
+                         Main.UplinkCheckBox.Checked = True
+                         Main.RepetitionNumericUpDown.Value = 1
+                         Main.SignalDataGrid.Item(0, 1) = False
+                         Main.SelectedButton.PerformClick()
+                         Assert.Equal({"beta", "1 signals average"}, ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("Signal"))).ToArray())
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     ''' <summary>Starts the program with alpha, beta, gamma in the list and gamma moved up before beta.</summary>
     Private Shared Function StartWithMovedList(Optional ByVal WorkDir As String = Nothing) As Form1
         Dim Main As Form1 = ProgramForm.Start(WorkDir)
