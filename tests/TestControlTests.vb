@@ -22,7 +22,7 @@ Public Class TestControlTests
     ''' Answers the Signal dialog as a user does: Browse, choose the file, Save. Browse is clicked
     ''' after the answer returns, so that its file dialog gets answered in turn.
     ''' </summary>
-    Public Shared Function PickWav(ByVal FileName As String) As Func(Of Form, Boolean)
+    Private Shared Function PickWav(ByVal FileName As String) As Func(Of Form, Boolean)
         Dim Busy As Boolean = False
         ResultData.AnswerFile(FileName)
         Dim FileAnswer As Func(Of Form, Boolean) = UiThread.Answer
@@ -40,7 +40,7 @@ Public Class TestControlTests
     End Function
 
     ''' <summary>Adds each wav through the Add button and the Signal dialog.</summary>
-    Public Shared Sub AddSignals(ByVal Main As Form1, ByVal ParamArray FileNames() As String)
+    Private Shared Sub AddSignals(ByVal Main As Form1, ByVal ParamArray FileNames() As String)
         For Each FileName As String In FileNames
             UiThread.Answer = PickWav(FileName)
             Main.AddButton.PerformClick()
@@ -49,11 +49,12 @@ Public Class TestControlTests
     End Sub
 
     ''' <summary>
-    ''' Starts the program with two signals in the list and the path 1 --> 2 made electrical with
-    ''' entered mobile input and output values, the uplink setup shipped in Files/ chosen, and the
-    ''' current folder set to the working folder, where the analyzer's degraded recording lands.
+    ''' Starts the program with two signals in the list and only the path 1 --> 2 checked, made
+    ''' electrical with entered mobile input and output values, the uplink setup shipped in Files/
+    ''' chosen, the repetitions per signal set, and the current folder set to the working folder,
+    ''' where the analyzer's degraded recording lands.
     ''' </summary>
-    Public Shared Function StartWithSignals() As Form1
+    Private Shared Function StartWithSignals(ByVal Repetitions As Integer) As Form1
         Dim Main As Form1 = ProgramForm.Start()
         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
         Directory.SetCurrentDirectory(WorkDir)
@@ -73,16 +74,16 @@ Public Class TestControlTests
             MakeWav(Path.Combine(WorkDir, Name & ".wav"), If(Name = "alpha", 3.0, 2.0))
             AddSignals(Main, Path.Combine(WorkDir, Name & ".wav"))
         Next
+        Main.UplinkCheckBox.Checked = True
+        Main.DownlinkCheckBox.Checked = False
+        Main.RepetitionNumericUpDown.Value = Repetitions
         Return Main
     End Function
 
     <Fact>
     Public Sub RunAllGivesRowsPerRepetitionTrimmedStatisticsAndAnAverage()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartWithSignals()
-                         Main.UplinkCheckBox.Checked = True
-                         Main.DownlinkCheckBox.Checked = False
-                         Main.RepetitionNumericUpDown.Value = 3
+                         Dim Main As Form1 = StartWithSignals(3)
                          Main.IgnoreHighestNumericUpDown.Value = 1
                          Main.IgnoreLowestNumericUpDown.Value = 1
                          Main.StoreCheckBox.Checked = True
@@ -111,9 +112,7 @@ Public Class TestControlTests
     <Fact>
     Public Sub RunMarkedMeasuresTheMarkedSignalAndShowsTheResults()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartWithSignals()
-                         Main.UplinkCheckBox.Checked = True
-                         Main.RepetitionNumericUpDown.Value = 1
+                         Dim Main As Form1 = StartWithSignals(1)
                          Main.SignalDataGrid.CurrentRowIndex = 1
                          Main.MarkedButton.PerformClick()
                          Assert.Equal({"beta"}, ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("Signal"))).ToArray())
@@ -127,9 +126,7 @@ Public Class TestControlTests
     <Fact>
     Public Sub RunSelectedMeasuresOnlySelectedSignals()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = StartWithSignals()
-                         Main.UplinkCheckBox.Checked = True
-                         Main.RepetitionNumericUpDown.Value = 1
+                         Dim Main As Form1 = StartWithSignals(1)
                          Main.SignalDataGrid.Item(0, 1) = False
                          Main.SelectedButton.PerformClick()
                          Assert.Equal({"beta", "1 signals average"}, ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("Signal"))).ToArray())
