@@ -211,7 +211,10 @@ Public Class TestControlTests
                          Assert.Equal(Folder, CStr(Main.SignalDataGrid.Item(0, 6)))
 
                          ' gamma moves up to the second place; Edit then opens gamma.
+                         Main.SignalDataGrid.CurrentRowIndex = 0
+                         Assert.False(Main.UpButton.Enabled)
                          Main.SignalDataGrid.CurrentRowIndex = 2
+                         Assert.False(Main.DownButton.Enabled)
                          Main.UpButton.PerformClick()
                          Assert.Equal({"alpha", "gamma", "beta"}, Names(Main))
                          Assert.Equal(1, Main.SignalDataGrid.CurrentRowIndex)
