@@ -209,6 +209,7 @@ Public Class TestControlTests
                          AddSignals(Main, Path.Combine(Folder, "beta.wav"), Path.Combine(Folder, "gamma.wav"))
                          Assert.Equal({"alpha", "beta", "gamma"}, Names(Main))
                          Assert.Equal(Folder, CStr(Main.SignalDataGrid.Item(0, 6)))
+                         Assert.Equal(0.5, CDbl(Main.SignalDataGrid.Item(0, 3)), 3)
 
                          ' gamma moves up to the second place; Edit then opens gamma.
                          Main.SignalDataGrid.CurrentRowIndex = 0
