@@ -368,6 +368,9 @@ Partial Public Class Form1
         SignalDataGrid.DataSource = SignalDataView
         ResultsDataGrid.SetDataBinding(XMLData, "Statistics")
         DelayResultDataGrid.SetDataBinding(XMLData, "DelayStatistics")
+        ' Mono's DataGrid takes a CurrentRowIndex only once it has a window handle, and the runs set
+        ' it also while the results tabs were never shown.
+        Dim GridHandles() As IntPtr = {ResultsDataGrid.Handle, DelayResultDataGrid.Handle}
 
         'Disable signal items if table is empty
         EnableSignalButtons()

@@ -611,9 +611,9 @@ Partial Public Class Form1
             MenuItem40.Enabled = False
             MenuItem41.Enabled = False
             Dim ChildRows() As DataRow
-            ' CurrentRowIndex selects the parent Statistics row. CurrentCell.RowNumber then
-            ' indexes that row's children, so both values must refer to the current grid state.
-            ChildRows = XMLData.Tables("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).GetChildRows(XMLData.Relations("StatisticsResult"))
+            ' The Statistics binding's position is the parent row, since in the child view the
+            ' grid's CurrentRowIndex is a child row. CurrentCell.RowNumber indexes its children.
+            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
             If ChildRows.Length = 0 Then
                 MenuItem27.Enabled = False
                 MenuItem45.Enabled = False
@@ -648,7 +648,7 @@ Partial Public Class Form1
     Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         Dim ChildRows() As DataRow
         Try
-            ChildRows = XMLData.Tables("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).GetChildRows(XMLData.Relations("StatisticsResult"))
+            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
             ' Any failure here, such as no current child row or a null DegradedFile, ends in the
             ' same generic message.
             PlayFile(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")))
@@ -660,7 +660,7 @@ Partial Public Class Form1
     Private Sub MenuItem45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         Dim ChildRows() As DataRow
         Try
-            ChildRows = XMLData.Tables("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).GetChildRows(XMLData.Relations("StatisticsResult"))
+            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
             FT_Analysis(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")), WorkingDir & "\" & AnalysisSetupFile)
         Catch ex As Exception
             MessageBox.Show("Unspecified error.", "Analyze Degraded File", MessageBoxButtons.OK, MessageBoxIcon.Error)

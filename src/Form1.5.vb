@@ -72,7 +72,7 @@ Partial Public Class Form1
 		Me.DataGridTableStyle5.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn67, Me.DataGridTextBoxColumn68, Me.DataGridTextBoxColumn69, Me.DataGridTextBoxColumn70, Me.DataGridTextBoxColumn71, Me.DataGridBoolColumn7, Me.DataGridTextBoxColumn72, Me.DataGridTextBoxColumn73, Me.DataGridTextBoxColumn74, Me.DataGridTextBoxColumn75, Me.DataGridTextBoxColumn76, Me.DataGridTextBoxColumn77, Me.DataGridTextBoxColumn78, Me.DataGridTextBoxColumn79, Me.DataGridTextBoxColumn80, Me.DataGridTextBoxColumn81, Me.DataGridTextBoxColumn82, Me.DataGridTextBoxColumn83, Me.DataGridTextBoxColumn84, Me.DataGridTextBoxColumn85})
 		Me.DataGridTableStyle5.HeaderForeColor = System.Drawing.SystemColors.ControlText
 		Me.DataGridTableStyle5.MappingName = "Result"
-		Me.ResultsDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2, Me.DataGridTableStyle5})
+		Me.ResultsDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2})
 		Me.DataGridTableStyle5.ReadOnly = True
 		Me.DataGridTextBoxColumn67.Format = ""
 		Me.DataGridTextBoxColumn67.FormatInfo = Nothing
@@ -324,7 +324,7 @@ Partial Public Class Form1
 		Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn33, Me.DataGridTextBoxColumn34, Me.DataGridTextBoxColumn44, Me.DataGridTextBoxColumn86, Me.DataGridTextBoxColumn45, Me.DataGridTextBoxColumn46, Me.DataGridTextBoxColumn47, Me.DataGridTextBoxColumn48, Me.DataGridTextBoxColumn49, Me.DataGridTextBoxColumn87})
 		Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
 		Me.DataGridTableStyle1.MappingName = "DelayResult"
-		Me.DelayResultDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle4, Me.DataGridTableStyle1})
+		Me.DelayResultDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle4})
 		Me.DataGridTableStyle1.ReadOnly = True
 		Me.DataGridTextBoxColumn33.Format = ""
 		Me.DataGridTextBoxColumn33.FormatInfo = Nothing

@@ -209,12 +209,12 @@ Partial Public Class Form1
                                                   CInt(IgnoreHighestNumericUpDown.Value), _
                                                   CInt(IgnoreLowestNumericUpDown.Value), MeasureIdentifier, _
                                                   ResultsList, StatisticsList, NewRows)
-                If ToResultsCheckBox.Checked Then
-                    TabControl1.SelectedIndex = 5
-                End If
                 ' Points the results grid at the last statistics row.
                 ResultsDataGrid.CurrentRowIndex = StatisticsList.Rows.Count - 1
                 EnableMOSResultButtons()
+                If ToResultsCheckBox.Checked Then
+                    TabControl1.SelectedIndex = 5
+                End If
             End If
             CloseUpx()
         Else

@@ -7,21 +7,23 @@ Imports PELLEVO.NetworkTest
 Public Class PlayAnalyzeTests
 
     ''' <summary>
-    ''' Puts a statistics row with two result rows into the data set as a MOS run leaves them, the
-    ''' first result row's degraded file a wav made here, and moves the results grid into that
-    ''' row's result rows, on the first. Mono's DataGrid fails to navigate a grid that is on screen
-    ''' into rows with their own table style ("Result") and cannot raise Navigate, so the grid is
-    ''' navigated before the Results tab is shown and the Navigate handler called as the grid would.
+    ''' Puts two statistics rows with two result rows each into the data set as a MOS run leaves
+    ''' them, the second row's first result's degraded file a wav made here, and moves the results
+    ''' grid on screen into that row's result rows and onto the first, as the user does.
     ''' </summary>
     Private Shared Function StartAtResult(ByRef DegradedFile As String) As Form1
         Dim Main As Form1 = ProgramForm.Start()
         DegradedFile = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
         TestControlTests.MakeWav(DegradedFile, 2.0)
         ResultData.AddRows(Main, "Statistics", "Result", "A", 2)
-        ResultData.Data(Main).Tables("Result").Rows(0)("DegradedFile") = DegradedFile
+        ResultData.AddRows(Main, "Statistics", "Result", "B", 2)
+        ResultData.Data(Main).Tables("Result").Rows(2)("DegradedFile") = DegradedFile
         Assert.False(Main.MenuItem27.Enabled Or Main.MenuItem45.Enabled)
-        Main.ResultsDataGrid.NavigateTo(0, "StatisticsResult")
-        ProgramForm.CallMethod(Main, "ResultsDataGrid_Navigate", Main.ResultsDataGrid, New NavigateEventArgs(True))
+        Main.TabControl1.SelectedIndex = 5
+        UiThread.Wait(200)
+        Main.ResultsDataGrid.CurrentRowIndex = 1
+        Main.ResultsDataGrid.NavigateTo(1, "StatisticsResult")
+        Main.ResultsDataGrid.CurrentCell = New DataGridCell(0, 1)
         Return Main
     End Function
 
