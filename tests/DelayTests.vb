@@ -21,16 +21,7 @@ Public Class DelayTests
     Private Function StartPaths(ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
         Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", PathDelay)
         Dim Main As Form1 = ProgramForm.Start()
-        UiThread.Answer = Function(Dialog As Form)
-                              If TypeOf Dialog Is ValueEntry Then CType(Dialog, ValueEntry).Value = 1000
-                              Dialog.DialogResult = If(TypeOf Dialog Is ValueEntry, DialogResult.OK, DialogResult.Cancel)
-                              Return True
-                          End Function
-        Main.TabControl1.SelectedTab = Main.TabPage1
-        Main.Generator1ElectricRadioButton.Checked = True
-        Main.Analyzer2ElectricRadioButton.Checked = True
-        Main.MobileInCalEnterButton1.PerformClick()
-        Main.DecoderCalEnterButton1.PerformClick()
+        ProgramForm.MakeUplinkElectrical(Main)
         Main.TabControl1.SelectedTab = Main.TabPage2
         Main.Generator2ElectricRadioButton.Checked = True
         Main.Analyzer1ElectricRadioButton.Checked = True

@@ -40,4 +40,22 @@ Public Module ProgramForm
         End Try
     End Function
 
+    ''' <summary>
+    ''' Makes the path 1 --> 2 electrical and enters its mobile input and decoder values (1000 mV
+    ''' each) through their Enter Value buttons. Every later dialog gets ValueEntry 1000 and OK, any
+    ''' other dialog (saving the value to a file) Cancel, until the caller sets another answer.
+    ''' </summary>
+    Public Sub MakeUplinkElectrical(ByVal Main As Form1)
+        UiThread.Answer = Function(Dialog As Form)
+                              If TypeOf Dialog Is ValueEntry Then CType(Dialog, ValueEntry).Value = 1000
+                              Dialog.DialogResult = If(TypeOf Dialog Is ValueEntry, DialogResult.OK, DialogResult.Cancel)
+                              Return True
+                          End Function
+        Main.TabControl1.SelectedTab = Main.TabPage1
+        Main.Generator1ElectricRadioButton.Checked = True
+        Main.Analyzer2ElectricRadioButton.Checked = True
+        Main.MobileInCalEnterButton1.PerformClick()
+        Main.DecoderCalEnterButton1.PerformClick()
+    End Sub
+
 End Module

@@ -58,16 +58,7 @@ Public Class TestControlTests
         Dim Main As Form1 = ProgramForm.Start()
         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
         Directory.SetCurrentDirectory(WorkDir)
-        UiThread.Answer = Function(Dialog As Form)
-                              If TypeOf Dialog Is ValueEntry Then CType(Dialog, ValueEntry).Value = 1000
-                              Dialog.DialogResult = If(TypeOf Dialog Is ValueEntry, DialogResult.OK, DialogResult.Cancel)
-                              Return True
-                          End Function
-        Main.TabControl1.SelectedTab = Main.TabPage1
-        Main.Generator1ElectricRadioButton.Checked = True
-        Main.Analyzer2ElectricRadioButton.Checked = True
-        Main.MobileInCalEnterButton1.PerformClick()
-        Main.DecoderCalEnterButton1.PerformClick()
+        ProgramForm.MakeUplinkElectrical(Main)
         Main.UplinkSetupTextBox.Text = Path.Combine(WorkDir, "Uplink_POLQA.set")
         Main.TabControl1.SelectedTab = Main.TabPage5
         For Each Name As String In {"alpha", "beta"}
