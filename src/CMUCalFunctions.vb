@@ -297,12 +297,9 @@ Public Class CMUCalFunctions
         UPVCommand("SENSe:FUNCtion:MMODe DUT")  'set measurement mode to degraded file
         If _BreakMeasurement Then EndMeasuring() : Return NaN
         If (DegradedFile <> String.Empty) Then  'save and move degraded output, if demanded
-            ' The waveform is stored here only when POLQA ran without normalization or a range
-            ' raise; with other functions it is always stored.
-            If Not (SigFunction = "POLQA" And (Normalize Or NormalizeThis)) Then
-                UPVCommand("MMEMory:STORe:PWAVeform 'D:/UPV/User/degraded.wav'")
-                If _BreakMeasurement Then EndMeasuring() : Return NaN       'copy file to local directory
-            End If
+            ' The waveform of this run is stored before it is copied, also after a normalization.
+            UPVCommand("MMEMory:STORe:PWAVeform 'D:/UPV/User/degraded.wav'")
+            If _BreakMeasurement Then EndMeasuring() : Return NaN       'copy file to local directory
             FilePath = FolderPath(DegradedFile)
             If Not Directory.Exists(FilePath) Then                          'check if directory exists
                 Directory.CreateDirectory(FilePath)                         'if not, create directory

@@ -77,6 +77,8 @@ Public Class TestControlTests
                          Dim Main As Form1 = StartWithSignals(3)
                          Main.IgnoreHighestNumericUpDown.Value = 1
                          Main.IgnoreLowestNumericUpDown.Value = 1
+                         ' Each run normalizes, and each stores its own degraded recording.
+                         Main.NormalizeEachRadioButton.Checked = True
                          Main.StoreCheckBox.Checked = True
                          Main.DegradedFolderTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Degraded")
                          Main.AllButton.PerformClick()
@@ -94,7 +96,7 @@ Public Class TestControlTests
                          Next
                          Assert.Equal((CDbl(Statistics(0)("MOSAverage")) + CDbl(Statistics(1)("MOSAverage"))) / 2, CDbl(Statistics(2)("MOSAverage")), 6)
                          Assert.True(Main.ExportButton.Enabled And Main.ReportAllButton.Enabled)
-                         Assert.True(File.Exists(Path.Combine(Main.DegradedFolderTextBox.Text, "beta_3.wav")))
+                         Assert.True(Results.All(Function(Row) CBool(Row("Normalize")) And File.Exists(CStr(Row("DegradedFile")).Replace("\", "/"))))
                          Assert.Equal(Path.Combine(Main.DegradedFolderTextBox.Text, "beta_3.wav"), CStr(Results(5)("DegradedFile")).Replace("\", "/"))
                          Main.Close()
                      End Sub)
