@@ -15,7 +15,7 @@ pgrep -x cupsd >/dev/null || cupsd
 for i in $(seq 1 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 lpadmin -d PDF
-dotnet build src/PELLEVONetworkTest.vbproj -nologo -v q
+dotnet build src/PELLEVONetworkTest.vbproj -nologo -v q -clp:ErrorsOnly
 PROGRAM_FOLDER="/Bellefen&Prisator/1GA68 Live Network Test"
 mkdir -p "$PROGRAM_FOLDER"
 cp -r src/ProgramFolder/. "$PROGRAM_FOLDER/"

@@ -117,6 +117,7 @@ Partial Public Class Form1
                 Abort = True
             End If
             UPVErrorWindow = Nothing
+            UPVRemote.ResetUPVErrorInfo()
         End If
     End Sub
 
@@ -137,6 +138,7 @@ Partial Public Class Form1
                 Abort = True
             End If
             UPVErrorWindow = Nothing
+            UPVRemote.ResetUPVErrorInfo()
         End If
         Return ReturnValue
     End Function

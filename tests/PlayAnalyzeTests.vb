@@ -75,4 +75,21 @@ Public Class PlayAnalyzeTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PlayOfAFileTheAnalyzerRejectsReportsTheErrorOnce()
+        UiThread.Run(Sub()
+                         Dim DegradedFile As String = Nothing
+                         Dim Main As Form1 = StartAtResult(DegradedFile)
+                         File.WriteAllText(DegradedFile, "not a wav")
+                         Dim Errors As New List(Of String)
+                         UiThread.Answer = Function(Dialog As Form)
+                                               If TypeOf Dialog Is UPVErrorMessage Then Errors.Add(Dialog.Controls(0).Text)
+                                               Return False
+                                           End Function
+                         Main.MenuItem27.PerformClick()
+                         Assert.Equal({"Command: MMEMory:LOAD:ARBitrary '" & DegradedFile & "'"}, Errors)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
 End Class
