@@ -2462,8 +2462,8 @@ Skip:
                 StatisticsRow("Band") = NewStatisticsRows(0).Item("Band")
                 StatisticsRow("Direction") = NewStatisticsRows(0).Item("Direction")
                 StatisticsRow("Signal") = NewStatisticsRows.Length.ToString + " signals average"
-                ' Culture-formatted current time, so each combined row gets its own identifier.
-                StatisticsRow("AverageIdentifier") = DateTime.Now.ToString
+                ' The current time to the tick (round-trip format), so each combined row gets its own identifier.
+                StatisticsRow("AverageIdentifier") = DateTime.Now.ToString("o")
                 For Counter = 0 To NewStatisticsRows.Length - 1
                     If AccToLength Then
                         Divider = Divider + NewStatisticsRows(Counter).Item("Length")

@@ -160,7 +160,7 @@ Partial Public Class Form1
                 UPVRemote.InitiateUpx("localhost")
                 Calib.LoadSetupAcoustic(SetupFileTextBox(GeneratorChannel - 1).Text, RefSignalName, SignalFile, GeneratorChannel, AnalyzerChannel, _
                                         _CalibrationDevice(0, GeneratorChannel - 1), QueveResampleCompLevel, EarCalFactor_inV_PA, EarCalFactor_V_PA, _
-                                        PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(AnalyzerChannel - 1).Value))
+                                        PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(GeneratorChannel - 1).Value))
                 ' On an analyzer error the connection is closed before leaving. Every path after
                 ' InitiateUpx ends with CloseUpx.
                 If UPVRemote.UPVError = True Then
@@ -230,7 +230,7 @@ Partial Public Class Form1
                     StartSetuppage = Calib.LoadSetup(GeneratorChannel, AnalyzerChannel, _
                                             MobileInCalValue(GeneratorChannel - 1), EarCalFactor_inV_PA, SetupFileTextBox(GeneratorChannel - 1).Text, _
                                             SignalFile, QueveResampleCompLevel, String.Empty, EarCalFactor_V_PA, False, _
-                                            PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(AnalyzerChannel - 1).Value))
+                                            PlaySingleRadioButton1.Checked, CDbl(AcousticDataNumericUpDown(GeneratorChannel - 1).Value))
                     If UPVRemote.UPVError = True Then
                         UPVRemote.CloseUpx()
                         LoadSetup = False

@@ -191,11 +191,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Measures only the row under the SignalDataGrid cursor. The identifier is the current time,
-    ''' so two runs within the same second share it.
+    ''' Measures only the row under the SignalDataGrid cursor. The identifier is the current time
+    ''' to the tick (round-trip format), as for every identifier of a MOS run.
     ''' </summary>
     Private Sub TestMarkedSignal(ByVal Acoustic As Boolean)
-        Dim MeasureIdentifier As String = Date.Now.ToString
+        Dim MeasureIdentifier As String = Date.Now.ToString("o")
         Dim Direction As String
         Dim Break As Boolean = False
         Dim NewRows() As DataRow
@@ -317,7 +317,7 @@ Partial Public Class Form1
                     Else
                         ReDim Preserve MeasureIdentifier(MeasureIdentifier.Length)
                     End If
-                    MeasureIdentifier(MeasureIdentifier.Length - 1) = Date.Now.ToString
+                    MeasureIdentifier(MeasureIdentifier.Length - 1) = Date.Now.ToString("o")
                     ' Boolean And does not short-circuit, so MeasureSignal runs even after an
                     ' earlier failure. Once ErrorFlag is False, though, it stays False and the
                     ' loop ends.
@@ -450,14 +450,14 @@ Partial Public Class Form1
             End If
             ' One AverageIdentifier is taken before the loop and stamped on every statistics row
             ' of this run, so the rows can be grouped as one run.
-            AverageIdentifier = Date.Now.ToString
+            AverageIdentifier = Date.Now.ToString("o")
             Do
                 If MeasureIdentifier Is Nothing Then
                     ReDim Preserve MeasureIdentifier(0)
                 Else
                     ReDim Preserve MeasureIdentifier(MeasureIdentifier.Length)
                 End If
-                MeasureIdentifier(MeasureIdentifier.Length - 1) = Date.Now.ToString
+                MeasureIdentifier(MeasureIdentifier.Length - 1) = Date.Now.ToString("o")
                 ErrorFlag = ErrorFlag And MeasureSignal(Index, MeasureIdentifier(MeasureIdentifier.Length - 1), ResultsList, Direction, NewRows, Break, Acoustic)
                 If Break Then
                     Exit Sub

@@ -443,9 +443,9 @@ Public Class MeasurementFunctions
                     PrintLine(3, DeliveredSmoothingValue.ToString("#.######"))
                     PrintLine(3, MouthCalValue.ToString("#.######"))
                     PrintLine(3, AmplitudeScaling.ToString("#.######"))
-                    ' Converts seconds to milliseconds, so 0.0125 s is written as 12.5. Without
+                    ' The AVGDelay reply is in milliseconds and is written as it is. Without
                     ' CalibrateDelay the file has five lines.
-                    If CalibrateDelay Then PrintLine(3, (1000 * DelayInSeconds).ToString("#.######"))
+                    If CalibrateDelay Then PrintLine(3, DelayInSeconds.ToString("#.######"))
                     FileClose(3)
                     Success = True
                 Else
