@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Has the analyzer analyze a stored degraded file and shows the result. When the dialog is shown
-''' the analyzer state is stored, the analysis setup is loaded, the play file loaded before stays
-''' the reference, the file becomes the recording to analyze, and one measurement runs. The
-''' stored state is then loaded again and the connection closed.
+''' the analyzer state is stored, the analysis setup is loaded, the signal the file was measured
+''' with becomes the play file and so the reference, the file becomes the recording to analyze,
+''' and one measurement runs. The stored state is then loaded again and the connection closed.
 ''' </summary>
 Public Class Analysis
     Inherits System.Windows.Forms.Form
@@ -10,19 +10,21 @@ Public Class Analysis
     Private _FileName As String
     Private _SetupName As String
     Private _WorkingDir As String
+    Private _ReferenceName As String
     Private ResultTextBox As New TextBox With {.Multiline = True, .ReadOnly = True, .Left = 10, .Top = 10, .Width = 400, .Height = 100}
 
     ''' <summary>
-    ''' FileName is the degraded file, SetupName the analysis setup file and WorkingDir the folder
-    ''' where the analyzer state is kept meanwhile. The analysis needs no option, so HasB2 changes
-    ''' nothing.
+    ''' FileName is the degraded file, SetupName the analysis setup file, WorkingDir the folder
+    ''' where the analyzer state is kept meanwhile and ReferenceName the signal the file was
+    ''' measured with. The analysis needs no option, so HasB2 changes nothing.
     ''' </summary>
-    Public Sub New(ByVal FileName As String, ByVal SetupName As String, ByVal WorkingDir As String, ByVal HasB2 As Boolean)
+    Public Sub New(ByVal FileName As String, ByVal SetupName As String, ByVal WorkingDir As String, ByVal HasB2 As Boolean, ByVal ReferenceName As String)
         MyBase.New()
         Dim CloseButton As New Button With {.Text = "Close", .DialogResult = DialogResult.OK, .Left = 330, .Top = 120}
         _FileName = FileName
         _SetupName = SetupName
         _WorkingDir = WorkingDir
+        _ReferenceName = ReferenceName
         Text = "Analyze Degraded Signal"
         FormBorderStyle = FormBorderStyle.FixedDialog
         MaximizeBox = False
@@ -35,7 +37,6 @@ Public Class Analysis
     End Sub
 
     Private Sub Analysis_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
-        Dim Reference As String
         Dim Function_V As String
         ResultTextBox.Text = "Analyzing '" & _FileName & "' ..."
         Application.DoEvents()
@@ -44,9 +45,8 @@ Public Class Analysis
             Exit Sub
         End If
         UPVCommand("MMEMory:STORe:STATe '" & _WorkingDir & "/previous.set'")
-        Reference = UPVQuery("MMEMory:LOAD:ARBitrary?")
         UPVCommand("MMEMory:LOAD:STATe '" & _SetupName & "'")
-        UPVCommand("MMEMory:LOAD:ARBitrary " & Reference)
+        UPVCommand("MMEMory:LOAD:ARBitrary '" & _ReferenceName & "'")
         UPVCommand("MMEMory:LOAD:PWAVeform '" & _FileName & "'")
         UPVStartSingle()
         Function_V = UPVQuery("SENSe:FUNCtion?")

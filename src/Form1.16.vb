@@ -387,10 +387,10 @@ Partial Public Class Form1
         End Try
         Return AppFolder
     End Function
-    Private Sub FT_Analysis(ByVal FileName As String, ByVal SetupName As String)
+    Private Sub FT_Analysis(ByVal FileName As String, ByVal SetupName As String, ByVal ReferenceName As String)
 
         Dim AnalysisWindow As Analysis
-        AnalysisWindow = New Analysis(FileName, SetupName, WorkingDir, HasB2)
+        AnalysisWindow = New Analysis(FileName, SetupName, WorkingDir, HasB2, ReferenceName)
         AnalysisWindow.ShowDialog()
         AnalysisWindow.Dispose()
         AnalysisWindow = Nothing

@@ -659,9 +659,14 @@ Partial Public Class Form1
 
     Private Sub MenuItem45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         Dim ChildRows() As DataRow
+        Dim StatisticsRow As DataRow
         Try
-            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
-            FT_Analysis(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")), WorkingDir & "\" & AnalysisSetupFile)
+            StatisticsRow = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position)
+            ChildRows = StatisticsRow.GetChildRows(XMLData.Relations("StatisticsResult"))
+            ' The reference is the file the row's run played (its Signal, e.g. "speech_eq1" for an
+            ' acoustic run), in the folder of the signal that the statistics row names.
+            FT_Analysis(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")), WorkingDir & "\" & AnalysisSetupFile, _
+                        SignalList.Rows.Cast(Of DataRow).First(Function(Row) Row("Name").Equals(StatisticsRow("Signal")))("FolderPath") & "\" & ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("Signal") & ".wav")
         Catch ex As Exception
             MessageBox.Show("Unspecified error.", "Analyze Degraded File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -72,7 +72,6 @@ Partial Public Class Form1
 		Me.DataGridTableStyle5.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn67, Me.DataGridTextBoxColumn68, Me.DataGridTextBoxColumn69, Me.DataGridTextBoxColumn70, Me.DataGridTextBoxColumn71, Me.DataGridBoolColumn7, Me.DataGridTextBoxColumn72, Me.DataGridTextBoxColumn73, Me.DataGridTextBoxColumn74, Me.DataGridTextBoxColumn75, Me.DataGridTextBoxColumn76, Me.DataGridTextBoxColumn77, Me.DataGridTextBoxColumn78, Me.DataGridTextBoxColumn79, Me.DataGridTextBoxColumn80, Me.DataGridTextBoxColumn81, Me.DataGridTextBoxColumn82, Me.DataGridTextBoxColumn83, Me.DataGridTextBoxColumn84, Me.DataGridTextBoxColumn85})
 		Me.DataGridTableStyle5.HeaderForeColor = System.Drawing.SystemColors.ControlText
 		Me.DataGridTableStyle5.MappingName = "Result"
-		Me.ResultsDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2})
 		Me.DataGridTableStyle5.ReadOnly = True
 		Me.DataGridTextBoxColumn67.Format = ""
 		Me.DataGridTextBoxColumn67.FormatInfo = Nothing
