@@ -599,6 +599,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub DeleteSignal(ByVal Row As Integer)
+        EndSignalEdit()
         If XMLData.Tables("Signal").Rows.Count > 0 Then
             If MessageBox.Show("Would you like to remove" & ControlChars.CrLf & "'" & SignalDataView(Row)("Name") & "'?", Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
                 SignalList.Rows.Remove(SignalDataView(Row).Row)
@@ -612,6 +613,15 @@ Partial Public Class Form1
         Else
             MessageBox.Show("Signal list is empty.", "Delete Signal", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Commits the signal grid's unfinished edit, such as a Sel. box just ticked, before rows are
+    ''' removed; the grid would otherwise commit it later into the row that then has its index, or
+    ''' past the end of the list.
+    ''' </summary>
+    Private Sub EndSignalEdit()
+        SignalDataGrid.EndEdit(DataGridTableStyle3.GridColumnStyles(SignalDataGrid.CurrentCell.ColumnNumber), SignalDataGrid.CurrentCell.RowNumber, False)
     End Sub
 
     Private Sub MoveUp(ByVal Row As Integer)

@@ -96,6 +96,7 @@ Partial Public Class Form1
         Dim DeleteRows() As Integer
         Dim i As Integer
 
+        EndSignalEdit()
         Try
             For CheckRow = 0 To XMLData.Tables("Signal").Rows.Count - 1
                 If Not IsDBNull(XMLData.Tables("Signal").Rows(CheckRow)("Select")) Then
@@ -121,6 +122,7 @@ Partial Public Class Form1
         End Try
     End Sub
     Private Sub ClearAllSignals()
+        EndSignalEdit()
         If MessageBox.Show("Remove all signals?", Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
             XMLData.Tables("Signal").Clear()
         End If
@@ -168,6 +170,7 @@ Partial Public Class Form1
 
         ' Replace: the current list is cleared before the file is read. The "No" values in the
         ' file are kept unchanged.
+        EndSignalEdit()
         If MessageBox.Show("Replace all signals currently in the list?", Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
             LoadFile = OpenFileDialog1
             LoadFile.InitialDirectory = SignalListDir
