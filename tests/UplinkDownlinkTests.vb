@@ -32,6 +32,15 @@ Public Class UplinkDownlinkTests
                          Assert.Equal({"UPV_1GA50_CAL", "mobile_out"}, File.ReadAllLines(WorkFile(Main, "Out1.ccl")).Take(2))
                          Assert.Equal(Value, 1000 * Val(File.ReadAllLines(WorkFile(Main, "Out1.ccl"))(2)), 1)
                          Assert.Equal(WorkFile(Main, "Out1.ccl"), Main.MobileOutCalFileTextBox1.Text)
+
+                         ' Twice the encoder constant gives twice the peak.
+                         UiThread.Answer = Function(F)
+                                               If Not Enter(1000)(F) Then F.DialogResult = DialogResult.Cancel
+                                               Return True
+                                           End Function
+                         Main.EncoderCalEnterButton1.PerformClick()
+                         Main.MobileOutCalButton2.PerformClick()
+                         Assert.InRange(Val(Main.MobileOutCalValueTextBox1.Text) / Value, 1.99, 2.01)
                          Main.Close()
                      End Sub)
     End Sub

@@ -95,6 +95,7 @@ Namespace UPx
         Private _eqF, _eqDb As Double()
         Private _traceX, _traceY As Double()
         Private _storedPwav As String = "''"
+        Private _setupDir As String = ""
         Private _depth As Integer
 
         Shared Sub New()
@@ -364,8 +365,12 @@ Namespace UPx
                     Return
                 End If
             ElseIf Has(FileKeys, b) Then
-                If Not LoadFileSetting(b, c.Key, Unquote(p)) Then Return
-                v = "'" & Unquote(p).Replace("'", "''") & "'"
+                Dim name As String = Unquote(p)
+                ' In a setup file, a name not found as given names the file beside the setup file.
+                If _depth > 0 AndAlso name <> "" AndAlso FindFile(name) Is Nothing AndAlso
+                   FindFile(IO.Path.Combine(_setupDir, name)) IsNot Nothing Then name = IO.Path.Combine(_setupDir, name)
+                If Not LoadFileSetting(b, c.Key, name) Then Return
+                v = "'" & name.Replace("'", "''") & "'"
             Else
                 v = If(p.StartsWith("'") OrElse p.StartsWith(""""), p, p.ToUpperInvariant())
                 If b = "SENS:FUNC" AndAlso v.StartsWith("POLQ") Then v = "POLQA"
@@ -489,6 +494,8 @@ Namespace UPx
             End If
             Dim lines As String() = IO.File.ReadAllLines(file)
             Reset()
+            Dim outer As String = _setupDir
+            _setupDir = IO.Path.GetDirectoryName(file)
             _depth += 1
             Try
                 For Each line As String In lines
@@ -500,6 +507,7 @@ Namespace UPx
                 Next
             Finally
                 _depth -= 1
+                _setupDir = outer
             End Try
         End Sub
 
