@@ -112,6 +112,7 @@ Public Class LimitCheck
         Dim Statistics As DataTable = XMLData.Tables(StatisticsTable)
         Dim Check As DataTable = XMLData.Tables(CheckTable)
         Dim Row, CheckRow As DataRow
+        Dim Family() As DataRow
         Dim Values() As Double
         Dim Percentile As Object
 
@@ -123,7 +124,10 @@ Public Class LimitCheck
                 For Each Column As DataColumn In Check.Columns
                     If Statistics.Columns.Contains(Column.ColumnName) Then CheckRow(Column.ColumnName) = Row(Column.ColumnName)
                 Next
-                Values = Row.GetChildRows(Relation).Where(Function(Child) Not IsDBNull(Child(ValueColumn))).Select(Function(Child) CDbl(Child(ValueColumn))).OrderBy(Function(Value) Value).ToArray()
+                ' An average row has no result rows of its own; it takes those of the signal rows sharing its SignalAverageIdentifier.
+                Family = {Row}
+                If Row.GetChildRows(Relation).Length = 0 AndAlso Statistics.Columns.Contains("SignalAverageIdentifier") AndAlso Not IsDBNull(Row("SignalAverageIdentifier")) Then Family = Statistics.Rows.Cast(Of DataRow).Where(Function(Other) Other("SignalAverageIdentifier").Equals(Row("SignalAverageIdentifier"))).ToArray()
+                Values = Family.SelectMany(Function(Member) Member.GetChildRows(Relation)).Where(Function(Child) Not IsDBNull(Child(ValueColumn))).Select(Function(Child) CDbl(Child(ValueColumn))).OrderBy(Function(Value) Value).ToArray()
                 CheckRow("Count") = Values.Length
                 Percentile = DBNull.Value
                 If Limits.ContainsKey("Pct") Then

@@ -54,6 +54,27 @@ Public Class LimitCheckTests
     End Sub
 
     <Fact>
+    Public Sub AnAverageRowsPercentileIsTakenOverItsSignalsResults()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Main.TabControl1.SelectedIndex = 5
+                         Dim Rows() As DataRow = {ResultData.AddRows(Main, "Statistics", "Result", "A", 3), ResultData.AddRows(Main, "Statistics", "Result", "B", 3), ResultData.AddRows(Main, "Statistics", "Result", "Avg", 0)}
+                         SetValues(Rows(0), "MOSMin", 3.0, "MOSAverage", 3.5, "StatisticsResult", "MOS", 3.0, 3.5, 4.0)
+                         SetValues(Rows(1), "MOSMin", 3.0, "MOSAverage", 3.4, "StatisticsResult", "MOS", 4.2, 3.0, 3.1)
+                         SetValues(Rows(2), "MOSMin", 3.0, "MOSAverage", 3.45, "StatisticsResult", "MOS")
+                         For Each Row As DataRow In Rows
+                             Row("SignalAverageIdentifier") = "Run"
+                         Next
+                         ProgramForm.SetField(Main, "MOSLimitFile", LimitFile("Minimum = 2.5", "Average = 3.0", "Pct = 50", "Percentile = 3.1"))
+                         Assert.Equal({"Passed", "Passed", "Passed"}, CheckVerdicts(Main, Main.MOSCheckAllButton, "MOSCheck"))
+                         Assert.Equal(3.1, ResultData.Data(Main).Tables("MOSCheck").Rows(2)("Percentile"))
+                         ProgramForm.SetField(Main, "MOSLimitFile", LimitFile("Minimum = 2.5", "Average = 3.0", "Pct = 50", "Percentile = 3.2"))
+                         Assert.Equal({"Passed", "Failed", "Failed"}, CheckVerdicts(Main, Main.MOSCheckAllButton, "MOSCheck"))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DelayRowsOnBothSidesOfALimitPassAndFailWithTheDelayTabsOptions()
         UiThread.Run(Sub()
                          Dim Main As Form1 = ProgramForm.Start()
