@@ -7,23 +7,24 @@ Imports PELLEVO.NetworkTest
 Public Class PlayAnalyzeTests
 
     ''' <summary>
-    ''' Puts two statistics rows with two result rows each into the data set as a MOS run leaves
-    ''' them, the second row's first result's degraded file a wav made here, and moves the results
-    ''' grid on screen into that row's result rows and onto the first, as the user does.
+    ''' Runs All on the signals alpha and beta with their degraded recordings stored, and on the
+    ''' Results tab opens the result rows of alpha's statistics row as the user does: a click on the
+    ''' "+" in its row header, one on the StatisticsResult link under it, one on its result row.
     ''' </summary>
     Private Shared Function StartAtResult(ByRef DegradedFile As String) As Form1
-        Dim Main As Form1 = ProgramForm.Start()
-        DegradedFile = Path.Combine(CStr(ProgramForm.GetField(Main, "WorkingDir")), "alpha_1.wav")
-        TestControlTests.MakeWav(DegradedFile, 2.0)
-        ResultData.AddRows(Main, "Statistics", "Result", "A", 2)
-        ResultData.AddRows(Main, "Statistics", "Result", "B", 2)
-        ResultData.Data(Main).Tables("Result").Rows(2)("DegradedFile") = DegradedFile
+        Dim Main As Form1 = TestControlTests.StartWithSignals(1)
+        Main.StoreCheckBox.Checked = True
+        Main.DegradedFolderTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Degraded")
+        Main.AllButton.PerformClick()
+        DegradedFile = CStr(ResultData.Data(Main).Tables("Result").Rows(0)("DegradedFile"))
         Assert.False(Main.MenuItem27.Enabled Or Main.MenuItem45.Enabled)
         Main.TabControl1.SelectedIndex = 5
         UiThread.Wait(200)
-        Main.ResultsDataGrid.CurrentRowIndex = 1
-        Main.ResultsDataGrid.NavigateTo(1, "StatisticsResult")
-        Main.ResultsDataGrid.CurrentCell = New DataGridCell(0, 1)
+        Dim Row As Rectangle = Main.ResultsDataGrid.GetCellBounds(0, 0)
+        ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left - 3, Row.Top + Row.Height \ 2)
+        ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left + 20, Row.Bottom + 8)
+        Row = Main.ResultsDataGrid.GetCellBounds(0, 2)
+        ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left + 5, Row.Top + Row.Height \ 2)
         Return Main
     End Function
 
@@ -57,7 +58,7 @@ Public Class PlayAnalyzeTests
     End Sub
 
     <Fact>
-    Public Sub AnalyzeShowsTheAnalyzersResultForTheFile()
+    Public Sub AnalyzeOfTheFirstSignalsResultGivesItsRunsDelayAndMOS()
         UiThread.Run(Sub()
                          Dim DegradedFile As String = Nothing
                          Dim Main As Form1 = StartAtResult(DegradedFile)
@@ -68,8 +69,10 @@ Public Class PlayAnalyzeTests
                                              End Sub)
                          Main.MenuItem45.PerformClick()
                          Assert.Contains(DegradedFile, Shown)
-                         Dim Score As Double = Val(Shown.Substring(Shown.IndexOf("POLQA MOS: ") + 11))
-                         Assert.InRange(Score, 1.0, 4.75)
+                         ' Analysed against alpha, the signal of its run, not beta, played last.
+                         Dim Run As DataRow = ResultData.Data(Main).Tables("Result").Rows(0)
+                         Assert.InRange(Val(Shown.Substring(Shown.IndexOf("Average delay: ") + 15)), CDbl(Run("AvgDelay")) - 1, CDbl(Run("AvgDelay")) + 1)
+                         Assert.InRange(Val(Shown.Substring(Shown.IndexOf("POLQA MOS: ") + 11)), CDbl(Run("MOS")) - 0.25, CDbl(Run("MOS")) + 0.25)
                          Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)

@@ -40,6 +40,14 @@ Public Module ProgramForm
         End Try
     End Function
 
+    ''' <summary>Presses and releases the left mouse button on the grid at X, Y, as the user's mouse does.</summary>
+    Public Sub ClickGrid(ByVal Grid As DataGrid, ByVal X As Integer, ByVal Y As Integer)
+        For Each Name As String In {"OnMouseDown", "OnMouseUp"}
+            CallMethod(Grid, Name, New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0))
+        Next
+        UiThread.Wait(100)
+    End Sub
+
     ''' <summary>
     ''' Makes the path 1 --> 2 electrical and enters its mobile input and decoder values (1000 mV
     ''' each) through their Enter Value buttons. Every later dialog gets ValueEntry 1000 and OK, any

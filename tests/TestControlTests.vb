@@ -5,15 +5,19 @@ Imports PELLEVO.NetworkTest
 ''' </summary>
 Public Class TestControlTests
 
-    ''' <summary>Writes a mono 48 kHz 16-bit wav of the given length (a 1 kHz tone).</summary>
+    ''' <summary>
+    ''' Writes a mono 48 kHz 16-bit wav of the given length: noise of its own for each length, so
+    ''' that a delay found in it is unambiguous and a file of another length doesn't match it.
+    ''' </summary>
     Public Shared Sub MakeWav(ByVal FileName As String, ByVal Seconds As Double)
         Dim Samples As Integer = CInt(48000 * Seconds)
+        Dim Noise As New Random(Samples)
         Using Writer As New BinaryWriter(File.Create(FileName))
             Writer.Write("RIFF".ToCharArray()) : Writer.Write(36 + 2 * Samples) : Writer.Write("WAVEfmt ".ToCharArray())
             Writer.Write(16) : Writer.Write(CShort(1)) : Writer.Write(CShort(1)) : Writer.Write(48000) : Writer.Write(96000)
             Writer.Write(CShort(2)) : Writer.Write(CShort(16)) : Writer.Write("data".ToCharArray()) : Writer.Write(2 * Samples)
             For i As Integer = 0 To Samples - 1
-                Writer.Write(CShort(8000 * Math.Sin(2 * Math.PI * 1000 * i / 48000)))
+                Writer.Write(CShort(8000 * (2 * Noise.NextDouble() - 1)))
             Next
         End Using
     End Sub
@@ -54,7 +58,7 @@ Public Class TestControlTests
     ''' chosen, the repetitions per signal set, and the current folder set to the working folder,
     ''' where the analyzer's degraded recording lands.
     ''' </summary>
-    Private Shared Function StartWithSignals(ByVal Repetitions As Integer) As Form1
+    Friend Shared Function StartWithSignals(ByVal Repetitions As Integer) As Form1
         Dim Main As Form1 = ProgramForm.Start()
         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
         Directory.SetCurrentDirectory(WorkDir)
@@ -128,6 +132,35 @@ Public Class TestControlTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RunAllOnBothPathsGivesEachPathItsRowsWithUniqueIdentifiersAndItsOwnDelay()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithSignals(1)
+                         ProgramForm.MakeUplinkElectrical(Main)
+                         Main.TabControl1.SelectedTab = Main.TabPage2
+                         Main.Generator2ElectricRadioButton.Checked = True
+                         Main.Analyzer1ElectricRadioButton.Checked = True
+                         Main.EncoderCalEnterButton1.PerformClick()
+                         Main.MobileOutCalEnterButton1.PerformClick()
+                         UiThread.Answer = Nothing
+                         Main.DownlinkSetupTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Downlink_POLQA.set")
+                         Main.DownlinkCheckBox.Checked = True
+                         ' Each tab's Measurement Delay: 0.7 s on 1 --> 2, 1.5 s on 2 --> 1, which loads last.
+                         Main.DelayNumericUpDown1.Value = 0.7D
+                         Main.DelayNumericUpDown2.Value = 1.5D
+                         Main.AllButton.PerformClick()
+                         Dim Statistics As DataRow() = ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).ToArray()
+                         Assert.Equal({"1 --> 2 alpha", "1 --> 2 beta", "1 --> 2 2 signals average", "2 --> 1 alpha", "2 --> 1 beta", "2 --> 1 2 signals average"},
+                                      Statistics.Select(Function(Row) Row("Direction") & " " & Row("Signal")).ToArray())
+                         Assert.Equal(6, Statistics.Select(Function(Row) Row("AverageIdentifier")).Distinct().Count())
+                         UPVRemote.InitiateUpx("localhost")
+                         Assert.Equal(1.5, Val(UPVRemote.UPVQuery2("TRIG:DEL?")), 3)
+                         UPVRemote.CloseUpx()
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     ''' <summary>Starts the program with alpha, beta, gamma in the list and gamma moved up before beta.</summary>
     Private Shared Function StartWithMovedList(Optional ByVal WorkDir As String = Nothing) As Form1
         Dim Main As Form1 = ProgramForm.Start(WorkDir)
@@ -178,6 +211,30 @@ Public Class TestControlTests
                          Main.MenuItem23.PerformClick()
                          Assert.Empty(Names(Main))
                          Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAndRemoveSelectedRightAfterTickingSelTakeTheRowAndSurviveTheNextClick()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithMovedList()
+                         Dim Grid As DataGrid = Main.SignalDataGrid
+                         Main.MenuItem22.PerformClick()
+                         ' Sel. of beta, the last row, ticked with the mouse; Remv., OK; a click on alpha.
+                         Dim Cell As Rectangle = Grid.GetCellBounds(2, 1)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + Cell.Width \ 2, Cell.Top + Cell.Height \ 2)
+                         Main.RemoveButton.PerformClick()
+                         Cell = Grid.GetCellBounds(0, 2)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+                         Assert.Equal({"alpha", "gamma"}, Names(Main))
+                         ' Sel. of gamma ticked; Remove Selected takes it; a click on alpha.
+                         Cell = Grid.GetCellBounds(1, 1)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + Cell.Width \ 2, Cell.Top + Cell.Height \ 2)
+                         Main.MenuItem23.PerformClick()
+                         Cell = Grid.GetCellBounds(0, 2)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+                         Assert.Equal({"alpha"}, Names(Main))
                          Main.Close()
                      End Sub)
     End Sub
