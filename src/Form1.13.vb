@@ -616,12 +616,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Commits the signal grid's unfinished edit, such as a Sel. box just ticked, before rows are
-    ''' removed; the grid would otherwise commit it later into the row that then has its index, or
-    ''' past the end of the list.
+    ''' Before rows are removed, moves the signal grid's cursor to the first cell: its unfinished
+    ''' edit, such as a Sel. box just ticked, is committed while its row is there, and the cursor
+    ''' is left on no removed row, where the grid would commit into a row that is gone.
     ''' </summary>
     Private Sub EndSignalEdit()
-        SignalDataGrid.EndEdit(DataGridTableStyle3.GridColumnStyles(SignalDataGrid.CurrentCell.ColumnNumber), SignalDataGrid.CurrentCell.RowNumber, False)
+        SignalDataGrid.CurrentCell = New DataGridCell(0, 0)
     End Sub
 
     Private Sub MoveUp(ByVal Row As Integer)
