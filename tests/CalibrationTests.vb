@@ -109,7 +109,12 @@ Public Class CalibrationTests
                          Assert.InRange(Val(Cal(1)), -23.31, -22.71)
                          Assert.InRange(Val(Cal(2)), 95, 100.5)
                          Assert.True(File.Exists(WorkFile(Main, "tone_eq1.wav")))
-                         Assert.Equal(Cal(1), File.ReadAllLines(WorkFile(Main, "tone_eq1.cal"))(1))
+                         Dim EqCal As String() = File.ReadAllLines(WorkFile(Main, "tone_eq1.cal"))
+                         Assert.Equal(Cal(1), EqCal(1))
+                         ' The equalization delay line holds the analyzer's AVGDelay reply as it is, in ms.
+                         UPVRemote.InitiateUpx("localhost")
+                         Assert.Equal(Val(UPVRemote.UPVQuery2("SENSe:FUNCtion:POLQa:AVGDelay?")), Val(EqCal(5)), 4)
+                         UPVRemote.CloseUpx()
                          Main.Close()
                      End Sub)
     End Sub

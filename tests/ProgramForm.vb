@@ -40,8 +40,12 @@ Public Module ProgramForm
         End Try
     End Function
 
-    ''' <summary>Presses and releases the left mouse button on the grid at X, Y, as the user's mouse does.</summary>
+    ''' <summary>
+    ''' Presses and releases the left mouse button on the grid at X, Y, as the user's mouse does;
+    ''' the grid enters first where it has no focus.
+    ''' </summary>
     Public Sub ClickGrid(ByVal Grid As DataGrid, ByVal X As Integer, ByVal Y As Integer)
+        If Not Grid.ContainsFocus Then CallMethod(Grid, "OnEnter", EventArgs.Empty)
         For Each Name As String In {"OnMouseDown", "OnMouseUp"}
             CallMethod(Grid, Name, New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0))
         Next

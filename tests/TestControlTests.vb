@@ -148,7 +148,9 @@ Public Class TestControlTests
                          ' Each tab's Measurement Delay: 0.7 s on 1 --> 2, 1.5 s on 2 --> 1, which loads last.
                          Main.DelayNumericUpDown1.Value = 0.7D
                          Main.DelayNumericUpDown2.Value = 1.5D
+                         Main.TabControl1.SelectedTab = Main.TabPage5
                          Main.AllButton.PerformClick()
+                         Assert.Empty(UiThread.Messages)
                          Dim Statistics As DataRow() = ResultData.Data(Main).Tables("Statistics").Rows.Cast(Of DataRow).ToArray()
                          Assert.Equal({"1 --> 2 alpha", "1 --> 2 beta", "1 --> 2 2 signals average", "2 --> 1 alpha", "2 --> 1 beta", "2 --> 1 2 signals average"},
                                       Statistics.Select(Function(Row) Row("Direction") & " " & Row("Signal")).ToArray())
@@ -156,7 +158,6 @@ Public Class TestControlTests
                          UPVRemote.InitiateUpx("localhost")
                          Assert.Equal(1.5, Val(UPVRemote.UPVQuery2("TRIG:DEL?")), 3)
                          UPVRemote.CloseUpx()
-                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub
@@ -216,24 +217,25 @@ Public Class TestControlTests
     End Sub
 
     <Fact>
-    Public Sub RemoveAndRemoveSelectedRightAfterTickingSelTakeTheRowAndSurviveTheNextClick()
+    Public Sub RemoveAndRemoveSelectedRightAfterAClickInSelSurviveTheNextClick()
         UiThread.Run(Sub()
                          Dim Main As Form1 = StartWithMovedList()
                          Dim Grid As DataGrid = Main.SignalDataGrid
+                         Dim ClickCell = Sub(Row As Integer, Column As Integer)
+                                             Dim Cell As Rectangle = Grid.GetCellBounds(Row, Column)
+                                             ProgramForm.ClickGrid(Grid, Cell.Left + Cell.Width \ 2, Cell.Top + Cell.Height \ 2)
+                                         End Sub
                          Main.MenuItem22.PerformClick()
-                         ' Sel. of beta, the last row, ticked with the mouse; Remv., OK; a click on alpha.
-                         Dim Cell As Rectangle = Grid.GetCellBounds(2, 1)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + Cell.Width \ 2, Cell.Top + Cell.Height \ 2)
+                         ' The cursor into beta's Sel. box, the last row; Remv., OK; a click on alpha.
+                         ClickCell(2, 1)
                          Main.RemoveButton.PerformClick()
-                         Cell = Grid.GetCellBounds(0, 2)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+                         ClickCell(0, 2)
                          Assert.Equal({"alpha", "gamma"}, Names(Main))
-                         ' Sel. of gamma ticked; Remove Selected takes it; a click on alpha.
-                         Cell = Grid.GetCellBounds(1, 1)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + Cell.Width \ 2, Cell.Top + Cell.Height \ 2)
+                         ' gamma's Sel. box ticked (a second click toggles it); Remove Selected takes it.
+                         ClickCell(1, 1)
+                         ClickCell(1, 1)
                          Main.MenuItem23.PerformClick()
-                         Cell = Grid.GetCellBounds(0, 2)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+                         ClickCell(0, 2)
                          Assert.Equal({"alpha"}, Names(Main))
                          Main.Close()
                      End Sub)
