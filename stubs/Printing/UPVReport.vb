@@ -32,9 +32,7 @@ Namespace SELDANOR.UPV.Internal.Printing
                 RaiseEvent PrintPage(Me, e)
                 Return
             End If
-            ' Mono gives the upright page's bounds for a landscape page too.
             Dim Bounds As Rectangle = e.PageBounds
-            If e.PageSettings.Landscape And Bounds.Width < Bounds.Height Then Bounds = New Rectangle(0, 0, Bounds.Height, Bounds.Width)
             Using Page As New Bitmap(Bounds.Width, Bounds.Height)
                 Page.SetResolution(100, 100)
                 Using PageGraphics As Graphics = Graphics.FromImage(Page)
@@ -61,32 +59,42 @@ Namespace SELDANOR.UPV.Internal.Printing
 
         Public Sub PrintPreview()
             Dim Controller As PrintController = Document.PrintController
-            Dim Paper As PaperSize = Document.DefaultPageSettings.PaperSize
-            Dim WasLandscape As Boolean = Landscape
-            ' Mono's preview draws every page upright, so a landscape page is previewed as an
-            ' upright page of the turned size.
-            If WasLandscape Then
-                Document.DefaultPageSettings.PaperSize = New PaperSize(Paper.PaperName, Paper.Height, Paper.Width)
-                Landscape = False
-            End If
             Using Preview As New PrintPreviewDialog
                 Preview.Document = Document
                 Preview.Bounds = Screen.PrimaryScreen.WorkingArea
                 Preview.WindowState = FormWindowState.Maximized
-                Preview.ShowDialog()
+                Upright(Sub() Preview.ShowDialog())
             End Using
             ' Mono's preview leaves a controller of its own on the document, with which a later
             ' Print would only preview again.
             Document.PrintController = Controller
-            Document.DefaultPageSettings.PaperSize = Paper
-            Landscape = WasLandscape
         End Sub
 
         Public Sub PrintDialog()
+            Dim Controller As PrintController = Document.PrintController
             Using Dialog As New System.Windows.Forms.PrintDialog
                 Dialog.Document = Document
-                If Dialog.ShowDialog() = DialogResult.OK Then Document.Print()
+                If Dialog.ShowDialog() = DialogResult.OK Then Upright(AddressOf Document.Print)
             End Using
+            ' Mono's print dialog wraps the document's controller in one with a status dialog, with
+            ' which a later preview makes no page.
+            Document.PrintController = Controller
+        End Sub
+
+        ''' <summary>
+        ''' Runs a preview or print of a landscape report as upright pages of the turned size: Mono's
+        ''' preview draws every page upright, and CUPS turns the later pages of a landscape print.
+        ''' </summary>
+        Private Sub Upright(ByVal Run As Action)
+            Dim Paper As PaperSize = Document.DefaultPageSettings.PaperSize
+            Dim WasLandscape As Boolean = Landscape
+            If WasLandscape Then
+                Document.DefaultPageSettings.PaperSize = New PaperSize(Paper.PaperName, Paper.Height, Paper.Width)
+                Landscape = False
+            End If
+            Run()
+            Document.DefaultPageSettings.PaperSize = Paper
+            Landscape = WasLandscape
         End Sub
 
     End Class
