@@ -80,4 +80,36 @@ Public Class ReportTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PreviewAfterAPrintShowsTheReport()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Main.TabControl1.SelectedIndex = 5
+                         For Each Id As String In {"A", "B", "C"}
+                             ResultData.AddRows(Main, "Statistics", "Result", Id, 30)
+                         Next
+                         Main.IncludeDetailsCheckBox.Checked = True
+                         Main.IncludeOperatorCheckBox.Checked = False
+                         Main.IncludeCommentCheckBox.Checked = False
+                         CType(ProgramForm.GetField(Main, "_RPT").Document, PrintDocument).PrintController = New PreviewPrintController
+                         Dim SecondPage As Integer = -1
+                         ' The print dialog's own OK button; in the preview, the page shown when asked for the second.
+                         UiThread.Answer = Function(Dialog As Form)
+                                               If TypeOf Dialog IsNot PrintPreviewDialog Then Dialog.AcceptButton.PerformClick() : Return True
+                                               Dim Control As PrintPreviewControl = CType(Dialog, PrintPreviewDialog).PrintPreviewControl
+                                               Control.Refresh()
+                                               Control.StartPage = 1
+                                               SecondPage = Control.StartPage
+                                               Return False
+                                           End Function
+                         Main.PreviewCheckBox.Checked = False
+                         Main.ReportAllButton.PerformClick()
+                         Main.PreviewCheckBox.Checked = True
+                         Main.ReportAllButton.PerformClick()
+
+                         Assert.Equal(1, SecondPage)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
 End Class
