@@ -21,13 +21,7 @@ Public Class DelayTests
     Private Function StartPaths(ByVal PathDelay As String, ByVal SignalIndex As Integer) As Form1
         Environment.SetEnvironmentVariable("UPX_PATH_DELAY_MS", PathDelay)
         Dim Main As Form1 = ProgramForm.Start()
-        ProgramForm.MakeUplinkElectrical(Main)
-        Main.TabControl1.SelectedTab = Main.TabPage2
-        Main.Generator2ElectricRadioButton.Checked = True
-        Main.Analyzer1ElectricRadioButton.Checked = True
-        Main.EncoderCalEnterButton1.PerformClick()
-        Main.MobileOutCalEnterButton1.PerformClick()
-        UiThread.Answer = Nothing
+        ProgramForm.MakeBothPathsElectrical(Main)
         Main.TabControl1.SelectedTab = Main.TabPage8
         Main.DelaySignalComboBox.SelectedIndex = SignalIndex
         Return Main

@@ -70,4 +70,18 @@ Public Module ProgramForm
         Main.DecoderCalEnterButton1.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Makes 1 --> 2 electrical as MakeUplinkElectrical does, then 2 --> 1 with its encoder and
+    ''' mobile output values entered (1000 mV each), and resets the answer.
+    ''' </summary>
+    Public Sub MakeBothPathsElectrical(ByVal Main As Form1)
+        MakeUplinkElectrical(Main)
+        Main.TabControl1.SelectedTab = Main.TabPage2
+        Main.Generator2ElectricRadioButton.Checked = True
+        Main.Analyzer1ElectricRadioButton.Checked = True
+        Main.EncoderCalEnterButton1.PerformClick()
+        Main.MobileOutCalEnterButton1.PerformClick()
+        UiThread.Answer = Nothing
+    End Sub
+
 End Module

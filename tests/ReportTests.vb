@@ -25,15 +25,21 @@ Public Class ReportTests
         Return Pages
     End Function
 
+    ''' <summary>Starts on the Results tab with three statistics rows of 30 results each, Details on.</summary>
+    Private Shared Function StartWithResults() As Form1
+        Dim Main As Form1 = ProgramForm.Start()
+        Main.TabControl1.SelectedIndex = 5
+        For Each Id As String In {"A", "B", "C"}
+            ResultData.AddRows(Main, "Statistics", "Result", Id, 30)
+        Next
+        Main.IncludeDetailsCheckBox.Checked = True
+        Return Main
+    End Function
+
     <Fact>
     Public Sub ReportAllWithDetailsPrintsEveryRowOperatorDUTAndComment()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = ProgramForm.Start()
-                         Main.TabControl1.SelectedIndex = 5
-                         For Each Id As String In {"A", "B", "C"}
-                             ResultData.AddRows(Main, "Statistics", "Result", Id, 30)
-                         Next
-                         Main.IncludeDetailsCheckBox.Checked = True
+                         Dim Main As Form1 = StartWithResults()
                          Main.IncludeOperatorCheckBox.Checked = True
                          Main.IncludeCommentCheckBox.Checked = True
                          Main.IncludeDUTCheckBox.Checked = True
@@ -83,12 +89,7 @@ Public Class ReportTests
     <Fact>
     Public Sub PreviewAfterAPrintShowsTheReport()
         UiThread.Run(Sub()
-                         Dim Main As Form1 = ProgramForm.Start()
-                         Main.TabControl1.SelectedIndex = 5
-                         For Each Id As String In {"A", "B", "C"}
-                             ResultData.AddRows(Main, "Statistics", "Result", Id, 30)
-                         Next
-                         Main.IncludeDetailsCheckBox.Checked = True
+                         Dim Main As Form1 = StartWithResults()
                          Main.IncludeOperatorCheckBox.Checked = False
                          Main.IncludeCommentCheckBox.Checked = False
                          CType(ProgramForm.GetField(Main, "_RPT").Document, PrintDocument).PrintController = New PreviewPrintController

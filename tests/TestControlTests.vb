@@ -136,13 +136,7 @@ Public Class TestControlTests
     Public Sub RunAllOnBothPathsGivesEachPathItsRowsWithUniqueIdentifiersAndItsOwnDelay()
         UiThread.Run(Sub()
                          Dim Main As Form1 = StartWithSignals(1)
-                         ProgramForm.MakeUplinkElectrical(Main)
-                         Main.TabControl1.SelectedTab = Main.TabPage2
-                         Main.Generator2ElectricRadioButton.Checked = True
-                         Main.Analyzer1ElectricRadioButton.Checked = True
-                         Main.EncoderCalEnterButton1.PerformClick()
-                         Main.MobileOutCalEnterButton1.PerformClick()
-                         UiThread.Answer = Nothing
+                         ProgramForm.MakeBothPathsElectrical(Main)
                          Main.DownlinkSetupTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Downlink_POLQA.set")
                          Main.DownlinkCheckBox.Checked = True
                          ' Each tab's Measurement Delay: 0.7 s on 1 --> 2, 1.5 s on 2 --> 1, which loads last.
