@@ -168,9 +168,9 @@ Partial Public Class Form1
         Dim oldRow As DataRow
         Dim i As Integer
 
+        EndSignalEdit()
         ' Replace: the current list is cleared before the file is read. The "No" values in the
         ' file are kept unchanged.
-        EndSignalEdit()
         If MessageBox.Show("Replace all signals currently in the list?", Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
             LoadFile = OpenFileDialog1
             LoadFile.InitialDirectory = SignalListDir
