@@ -323,7 +323,6 @@ Partial Public Class Form1
 		Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn33, Me.DataGridTextBoxColumn34, Me.DataGridTextBoxColumn44, Me.DataGridTextBoxColumn86, Me.DataGridTextBoxColumn45, Me.DataGridTextBoxColumn46, Me.DataGridTextBoxColumn47, Me.DataGridTextBoxColumn48, Me.DataGridTextBoxColumn49, Me.DataGridTextBoxColumn87})
 		Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
 		Me.DataGridTableStyle1.MappingName = "DelayResult"
-		Me.DelayResultDataGrid.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle4})
 		Me.DataGridTableStyle1.ReadOnly = True
 		Me.DataGridTextBoxColumn33.Format = ""
 		Me.DataGridTextBoxColumn33.FormatInfo = Nothing
