@@ -81,6 +81,26 @@ Public Class DelayTests
                      End Sub)
     End Sub
 
+    ''' <summary>A click on the series' "+" and then on its link shows its single measurements.</summary>
+    <Fact>
+    Public Sub SeriesStatisticsRowOpensItsMeasurementsByItsPlusAndLink()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartPaths("123.4", 0)
+                         Main.DelayUplinkCheckBox.Checked = True
+                         Main.DelayRepetitionUpDown.Value = 3
+                         Main.DelayRunButton.PerformClick()
+                         Main.TabControl1.SelectedTab = CType(Main.DelayResultDataGrid.Parent, TabPage)
+                         UiThread.Wait(200)
+                         Dim Row As Rectangle = Main.DelayResultDataGrid.GetCellBounds(0, 0)
+                         ProgramForm.ClickGrid(Main.DelayResultDataGrid, Row.Left - 3, Row.Top + Row.Height \ 2)
+                         ProgramForm.ClickGrid(Main.DelayResultDataGrid, Row.Left + 20, Row.Bottom + 8)
+                         Assert.Equal("DelayStatistics.DelayStatisticsDelayResult", Main.DelayResultDataGrid.DataMember)
+                         Assert.Equal(3, Main.DelayResultDataGrid.BindingContext(Main.DelayResultDataGrid.DataSource, Main.DelayResultDataGrid.DataMember).Count)
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub SignalChoiceKeepsItsOwnSpeedFactorAndResolution()
         UiThread.Run(Sub()
