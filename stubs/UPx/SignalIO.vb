@@ -216,20 +216,29 @@ Namespace UPx
             End If
         End Sub
 
-        ' y(i) = sum over j of h(j) * x(i + offset - j), same length as x (zero outside x).
-        Public Function Convolve(x As Double(), h As Double(), offset As Integer) As Double()
-            Dim n As Integer = NextPow2(x.Length + h.Length)
+        ' Over n points (x and h zero-padded), the inverse transform of X * H, the circular
+        ' convolution of x and h, or with conjugate that of conj(X) * H, their circular
+        ' correlation: element k (mod n) is the sum of x(i) * h(i + k).
+        Public Function SpectrumProduct(x As Double(), h As Double(), n As Integer, conjugate As Boolean) As Double()
             Dim ar(n - 1), ai(n - 1), br(n - 1), bi(n - 1) As Double
             Array.Copy(x, ar, x.Length)
             Array.Copy(h, br, h.Length)
             Fft(ar, ai, False)
             Fft(br, bi, False)
             For i As Integer = 0 To n - 1
+                If conjugate Then ai(i) = -ai(i)
                 Dim r As Double = ar(i) * br(i) - ai(i) * bi(i)
                 ai(i) = ar(i) * bi(i) + ai(i) * br(i)
                 ar(i) = r
             Next
             Fft(ar, ai, True)
+            Return ar
+        End Function
+
+        ' y(i) = sum over j of h(j) * x(i + offset - j), same length as x (zero outside x).
+        Public Function Convolve(x As Double(), h As Double(), offset As Integer) As Double()
+            Dim n As Integer = NextPow2(x.Length + h.Length)
+            Dim ar As Double() = SpectrumProduct(x, h, n, False)
             Dim y(x.Length - 1) As Double
             For i As Integer = 0 To x.Length - 1
                 Dim k As Integer = i + offset

@@ -178,17 +178,7 @@ Namespace UPx
         ' Lag k (|k| <= maxLag) with the largest sum of r(i) * d(i + k).
         Private Function CoarseLag(r As Double(), d As Double(), maxLag As Integer) As Integer
             Dim n As Integer = NextPow2(r.Length + d.Length)
-            Dim ar(n - 1), ai(n - 1), br(n - 1), bi(n - 1) As Double
-            Array.Copy(r, ar, r.Length)
-            Array.Copy(d, br, d.Length)
-            Fft(ar, ai, False)
-            Fft(br, bi, False)
-            For i As Integer = 0 To n - 1
-                Dim re As Double = ar(i) * br(i) + ai(i) * bi(i)
-                ai(i) = ar(i) * bi(i) - ai(i) * br(i)
-                ar(i) = re
-            Next
-            Fft(ar, ai, True)
+            Dim ar As Double() = SpectrumProduct(r, d, n, True)
             Dim best As Integer = 0, bv As Double = Double.MinValue
             maxLag = Math.Min(maxLag, n \ 2 - 1)
             For k As Integer = -maxLag To maxLag
