@@ -20,10 +20,8 @@ Public Class PlayAnalyzeTests
         Assert.False(Main.MenuItem27.Enabled Or Main.MenuItem45.Enabled)
         Main.TabControl1.SelectedIndex = 5
         UiThread.Wait(200)
-        Dim Row As Rectangle = Main.ResultsDataGrid.GetCellBounds(0, 0)
-        ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left - 3, Row.Top + Row.Height \ 2)
-        ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left + 20, Row.Bottom + 8)
-        Row = Main.ResultsDataGrid.GetCellBounds(0, 2)
+        ProgramForm.OpenFirstRowsChildren(Main.ResultsDataGrid)
+        Dim Row As Rectangle = Main.ResultsDataGrid.GetCellBounds(0, 2)
         ProgramForm.ClickGrid(Main.ResultsDataGrid, Row.Left + 5, Row.Top + Row.Height \ 2)
         Return Main
     End Function

@@ -52,6 +52,13 @@ Public Module ProgramForm
         UiThread.Wait(100)
     End Sub
 
+    ''' <summary>Opens the first row's child rows as the user does: a click on the "+" in its row header, one on the relation link under it.</summary>
+    Public Sub OpenFirstRowsChildren(ByVal Grid As DataGrid)
+        Dim Row As Rectangle = Grid.GetCellBounds(0, 0)
+        ClickGrid(Grid, Row.Left - 3, Row.Top + Row.Height \ 2)
+        ClickGrid(Grid, Row.Left + 20, Row.Bottom + 8)
+    End Sub
+
     ''' <summary>
     ''' Makes the path 1 --> 2 electrical and enters its mobile input and decoder values (1000 mV
     ''' each) through their Enter Value buttons. Every later dialog gets ValueEntry 1000 and OK, any
