@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Globalization
 
 ''' <summary>
 ''' Calibration steps run against the audio analyzer through ProgramMonitoring and UPVRemote.
@@ -122,7 +123,7 @@ Public Class AcousticCalFunctions
                     Return NaN
                 End If
                 Call ProgramMonitoring.UPVCommand("SENSe:FREQuency " _
-                  & CalFrequency.ToString() & " HZ")
+                  & CalFrequency.ToString(CultureInfo.InvariantCulture) & " HZ")
                 If ProgramMonitoring.BreakMeasurement = True Then
                     Call ProgramMonitoring.EndMeasuring()
                     Return NaN
@@ -229,7 +230,7 @@ Public Class AcousticCalFunctions
             '
         End Try
         '
-        _Success = CompletionCode.Completed
+        If _Success <> CompletionCode.ErrorOccurred Then _Success = CompletionCode.Completed
         '
         Return result
         '
@@ -347,7 +348,7 @@ Public Class AcousticCalFunctions
                 ' Sets the input reference to the microphone calibration value in dBV. The graph
                 ' reference below is set to the same value.
                 Call ProgramMonitoring.UPVCommand("SENS:REF" _
-                  & Mic.ToString() & " " & MicCalValue.ToString() & " DBV")
+                  & Mic.ToString() & " " & MicCalValue.ToString(CultureInfo.InvariantCulture) & " DBV")
                 If ProgramMonitoring.BreakMeasurement = True Then
                     Call ProgramMonitoring.EndMeasuring()
                     Return NaN
@@ -731,6 +732,12 @@ Public Class AcousticCalFunctions
             '
         Catch ex As Exception
             '
+            ' Switch generator off:
+            Try
+                Call ProgramMonitoring.UPVCommand("OUTPUT OFF")
+            Catch
+            End Try
+            ProgramMonitoring.MeasureBox.Hide()
             Call ProgramMonitoring.ProcessErrorMessage("Mouth Calibration", _
               "Exception " & ex.ToString(), _
               "Mouth calibration not successful.", _
@@ -739,7 +746,7 @@ Public Class AcousticCalFunctions
             '
         End Try
         '
-        _Success = CompletionCode.Completed
+        If _Success <> CompletionCode.ErrorOccurred Then _Success = CompletionCode.Completed
         '
         Return result
         '
@@ -869,10 +876,10 @@ Public Class AcousticCalFunctions
                     PrintLine(3, "UPV_1GA62_SCL")
                     ' The format "#.######" rounds to six decimals and drops the leading zero, so
                     ' 0.5 prints as ".5". A value of 0 prints as an empty line.
-                    PrintLine(3, ScaleFactor.ToString("#.######")) ' add new file content
-                    PrintLine(3, SignalLevel.ToString("#.######"))
-                    PrintLine(3, MouthCalValue.ToString("#.######")) ' source sensitivity
-                    PrintLine(3, Value.ToString("#.######"))
+                    PrintLine(3, ScaleFactor.ToString("#.######", CultureInfo.InvariantCulture)) ' add new file content
+                    PrintLine(3, SignalLevel.ToString("#.######", CultureInfo.InvariantCulture))
+                    PrintLine(3, MouthCalValue.ToString("#.######", CultureInfo.InvariantCulture)) ' source sensitivity
+                    PrintLine(3, Value.ToString("#.######", CultureInfo.InvariantCulture))
 
                     FileClose(3)
 
@@ -907,6 +914,8 @@ Public Class AcousticCalFunctions
             ' assembly, not only the numbers 1 to 3 used in this method.
             FileClose()
             '
+        Finally
+            ApplicationProcess.Dispose()
         End Try
 
         Return PreFilterSuccess
