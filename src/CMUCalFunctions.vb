@@ -178,13 +178,13 @@ Public Class CMUCalFunctions
         Dim Result As Double = NaN              'result value
 
         DataString = UPVQuery("SOURce:PLAY:TIME?")      'playtime
-        If _BreakMeasurement Then EndMeasuring() : Return 0
+        If _BreakMeasurement Then EndMeasuring() : Return NaN
         ' Val reads the leading number and gives 0 for text it can't parse. Example: a play time
         ' of 8.3 s gives 8300 ms, 33200 ms with averaging, and a 66400 ms watchdog.
         MeasTime = 1000 * Val(DataString)              'convert to milliseconds
 
         DataString = UPVQuery("SENSe:FUNCTion:POLQA:AVERaging?")    'if averaging is applied
-        If _BreakMeasurement Then EndMeasuring() : Return 0
+        If _BreakMeasurement Then EndMeasuring() : Return NaN
         If DataString.ToLower.StartsWith("on") Then
             MeasTime = 4 * MeasTime                     'calculate 4 times of playtime
         End If
@@ -505,7 +505,7 @@ Public Class CMUCalFunctions
         If _BreakMeasurement Then EndMeasuring() : Return False
         ResultsRow("DegLevel") = Val(DataString)
         ResultBox.SecondaryResult = Val(DataString).ToString("0.00 dB")
-        DataString = UPVQuery("SENSe:FUNCtion:POLQa:AVGDelay?") 'get average delay
+        DataString = UPVQuery("SENSe:FUNCtion:PESQ:AVGDelay?") 'get average delay
         If _BreakMeasurement Then EndMeasuring() : Return False
         ResultsRow("AvgDelay") = Val(DataString)
         DataString = UPVQuery("MMEMory:STORe:PWAVeform?")       'get degraded file name
@@ -912,8 +912,8 @@ Public Class CMUCalFunctions
                         If _BreakMeasurement Then EndMeasuring() : Return NaN
                         CheckFlag = True
                         Dim StartTime As Integer
+                        StartTime = Environment.TickCount  'set timer for test timeout
                         Do
-                            StartTime = Environment.TickCount  'set timer for test timeout
                             ' The ring is refilled only after each level change, so readings taken
                             ' at the previous source level don't enter the average.
                             If CheckFlag Then               'at start of new measurement,
@@ -1030,8 +1030,8 @@ Public Class CMUCalFunctions
                         If _BreakMeasurement Then EndMeasuring() : Return NaN
                         CheckFlag = True
                         Dim StartTime As Integer
+                        StartTime = Environment.TickCount  'set timer for test timeout
                         Do
-                            StartTime = Environment.TickCount  'set timer for test timeout
                             If CheckFlag Then               'at start of new measurement,
                                 For Counter = 0 To 8            'get all level values
                                     UPVStartSingle()                        'trigger measurement
@@ -1389,7 +1389,7 @@ Public Class CMUCalFunctions
                 dLevOld1 = VoltageLevel
                 Application.DoEvents()
             Loop Until (DataValue / SignalLevel > 0.9 And DataValue / SignalLevel < 1.1 And MaxCount > 1) Or MaxCount > 10 Or Voltage >= 10 Or _BreakMeasurement
-            If MaxCount > 5 Then
+            If MaxCount > 10 Then
                 MeasureBox.Hide()
                 ProcessErrorMessage("Mobile Input Speech Calibration", "Mobile input voltage not adjustable.", "Check connections, disable AGC and re-try!")
                 GoTo Skip
@@ -1977,7 +1977,7 @@ Skip:
             Counter = 10
             Do
                 Counter = Counter + 1
-            Loop Until (ResultsB(Counter) < Intercepts(AscIndex) + Slopes(AscIndex) * Voltage(Counter) - 1) Or Counter > 40
+            Loop Until Counter > 40 OrElse (ResultsB(Counter) < Intercepts(AscIndex) + Slopes(AscIndex) * Voltage(Counter) - 1)
             PassFlag = (Slopes(AscIndex) > 0.8) And (Slopes(AscIndex) < 1.2) And (Counter < 41)
             If PassFlag Then
                 ' The segment between that point and the one before it is intersected with the
@@ -2345,7 +2345,10 @@ Skip:
                 Application.DoEvents()
                 Return False
             End If
-            GetResults(ResultsRow, DelayCorrection)
+            If Not GetResults(ResultsRow, DelayCorrection) Then
+                Break = True
+                Return False
+            End If
             If Not IsDBNull(ResultsRow) Then
                 If Not IsDBNull(ResultsRow.Item("DegLevel")) Then
                     ' Late-bound comparison of the column value; the run stops with Break set when
