@@ -35,7 +35,8 @@ Partial Public Class Form1
 
         ' Any control that gets an out-of-range value (a NumericUpDown Value outside
         ' Minimum..Maximum, a SelectedIndex past the item count, or a CByte outside 0..255)
-        ' throws. Control then jumps to the Catch and the rest of the file is skipped.
+        ' throws, as does reading past the end of a short file. Control then jumps to the inner
+        ' Catch, and the rest of the file is skipped.
         Try
             If File.Exists(FNam) Then
 
@@ -45,6 +46,7 @@ Partial Public Class Form1
 
                 ' If the header does not match, no settings are read, but the file is still closed
                 ' below.
+                Try
                 If LineInput(1) = "UPV_NTEST_SETUP" Then
 
                     ' Val gives 0 for empty or non-numeric text, so only a line reading 1 selects
@@ -359,6 +361,10 @@ Partial Public Class Form1
                     InputOK = LineInput(1)  ' DelayNumericUpDown2.Value
                     DelayNumericUpDown2.Value = CDec(Val(InputOK))
                 End If
+                Catch
+                    ' A short setup file or an out-of-range value ends reading here. Fields after
+                    ' the failing line keep their current values, and loading continues below.
+                End Try
 
                 ' This runs whenever the file exists, even when the header did not match, and it
                 ' replaces the value read into NetLevelNumericUpDown1 above. A unit flag of 1
@@ -369,16 +375,16 @@ Partial Public Class Form1
                 FileClose(1)
             End If
 
-            ' The XML data is read even when setup.set is missing, but it is skipped if reading
-            ' the setup threw.
+            ' The XML data is read even when setup.set is missing or reading the setup stopped
+            ' early.
             If File.Exists(XMLFileName) Then
                 XMLData.ReadXml(XMLFileName)
             End If
 
         Catch ex As Exception
             ' FileClose without arguments closes every file opened with FileOpen, so file 1 is
-            ' released after a failure at any point. The exception is swallowed, so fields after
-            ' the failing line keep their current values and the XML data is not loaded.
+            ' released after a failure at any point. The exception is swallowed, so an open or XML
+            ' read failure leaves the remaining data as it is.
             FileClose()
         End Try
 
