@@ -414,8 +414,9 @@ Partial Public Class Form1
 
         Catch ex As Exception
             ' FileClose with no argument closes every file opened through FileOpen. The error is
-            ' not reported, and if writing failed before this point, data.xml is left as it was.
+            ' shown to the user, and if writing failed before this point, data.xml is left as it was.
             FileClose()
+            MsgBox("Settings could not be saved: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -473,9 +474,10 @@ Partial Public Class Form1
             FileClose(51)
 
         Catch ex As Exception
-            ' Any read error is swallowed here. The caller gets no sign that the file was not
-            ' loaded.
+            ' Any read error is shown to the user here. The caller gets no sign that the file was
+            ' not loaded.
             FileClose(51)
+            MsgBox("Calibration file could not be read: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
