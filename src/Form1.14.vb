@@ -15,7 +15,7 @@ Partial Public Class Form1
         Dim CheckRow As Integer
         Dim i As Integer
         Dim DelayDV As DataView
-        Dim DeleteRows() As Integer
+        Dim DeleteRows() As Integer = {}
         Dim DeleteRow As Integer
 
         ' The view is sorted on AverageIdentifier so that Find can locate the detail rows that
@@ -93,7 +93,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ClearSelectedSignals()
         Dim CheckRow As Integer
-        Dim DeleteRows() As Integer
+        Dim DeleteRows() As Integer = {}
         Dim i As Integer
 
         EndSignalEdit()
