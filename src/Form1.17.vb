@@ -399,6 +399,7 @@ Partial Public Class Form1
                 TestObject.Manufacturer = .Manufacturer
                 TestObject.Serial = .Serial
             End If
+            .Dispose()
         End With
     End Sub
 
