@@ -185,6 +185,7 @@ Partial Public Class Form1
             TestObject.Serial = Editor.Serial
         End If
 
+        Editor.Dispose()
         Editor = Nothing
     End Sub
 
