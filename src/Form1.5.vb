@@ -277,13 +277,13 @@ Partial Public Class Form1
 		Me.DataGridTextBoxColumn36.MappingName = "SubtractDelay"
 		Me.DataGridTextBoxColumn36.ReadOnly = True
 		Me.DataGridTextBoxColumn36.Width = 60
-		Me.DataGridTextBoxColumn37.Format = "hh:mm:ss"
+		Me.DataGridTextBoxColumn37.Format = "HH:mm:ss"
 		Me.DataGridTextBoxColumn37.FormatInfo = Nothing
 		Me.DataGridTextBoxColumn37.HeaderText = "First Test @"
 		Me.DataGridTextBoxColumn37.MappingName = "StartTime"
 		Me.DataGridTextBoxColumn37.ReadOnly = True
 		Me.DataGridTextBoxColumn37.Width = 75
-		Me.DataGridTextBoxColumn38.Format = "hh:mm:ss"
+		Me.DataGridTextBoxColumn38.Format = "HH:mm:ss"
 		Me.DataGridTextBoxColumn38.FormatInfo = Nothing
 		Me.DataGridTextBoxColumn38.HeaderText = "Last Test @"
 		Me.DataGridTextBoxColumn38.MappingName = "EndTime"
@@ -350,7 +350,7 @@ Partial Public Class Form1
 		Me.DataGridTextBoxColumn45.HeaderText = "Sp. F."
 		Me.DataGridTextBoxColumn45.MappingName = "SpeedFactor"
 		Me.DataGridTextBoxColumn45.Width = 20
-		Me.DataGridTextBoxColumn46.Format = "hh:mm:ss"
+		Me.DataGridTextBoxColumn46.Format = "HH:mm:ss"
 		Me.DataGridTextBoxColumn46.FormatInfo = Nothing
 		Me.DataGridTextBoxColumn46.HeaderText = "Test Time"
 		Me.DataGridTextBoxColumn46.MappingName = "Time"
