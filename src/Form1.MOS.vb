@@ -80,29 +80,32 @@ Partial Public Class Form1
                     ' here only moves past that line, because Offset is recomputed after
                     ' FileClose.
                     FileOpen(5, ProcessSignal, OpenMode.Input)
-                    LineContents = LineInput(5)
-                    If LineContents = "UPV_1GA62_SCL" Then
+                    Try
                         LineContents = LineInput(5)
-                        IEC = Val(LineContents)
-                        LineContents = LineInput(5)
-                        Gain = Val(LineContents)
-                        LineContents = LineInput(5)
-                        Offset = Val(LineContents)
-                        LineContents = LineInput(5)
-                        Generator = Val(LineContents)
-                        ' ReferenceLevel is optional in the file and keeps its initial 0 when the
-                        ' line is absent.
-                        If Not EOF(5) Then
+                        If LineContents = "UPV_1GA62_SCL" Then
                             LineContents = LineInput(5)
-                            ReferenceLevel = Val(LineContents)
+                            IEC = Val(LineContents)
+                            LineContents = LineInput(5)
+                            Gain = Val(LineContents)
+                            LineContents = LineInput(5)
+                            Offset = Val(LineContents)
+                            LineContents = LineInput(5)
+                            Generator = Val(LineContents)
+                            ' ReferenceLevel is optional in the file and keeps its initial 0 when the
+                            ' line is absent.
+                            If Not EOF(5) Then
+                                LineContents = LineInput(5)
+                                ReferenceLevel = Val(LineContents)
+                            End If
+                        Else
+                            MeasureBox.Hide()
+                            ProcessErrorMessage(ProgramStep, "Invalid content in file" & vbNewLine & "'" & ProcessSignal _
+                                                & "'", String.Empty, "Error")
+                            ErrorFlag = False
                         End If
-                    Else
-                        MeasureBox.Hide()
-                        ProcessErrorMessage(ProgramStep, "Invalid content in file" & vbNewLine & "'" & ProcessSignal _
-                                            & "'", String.Empty, "Error")
-                        ErrorFlag = False
-                    End If
-                    FileClose(5)
+                    Finally
+                        FileClose(5)
+                    End Try
                     ' The offset is -IEC - 4.7 dB plus the generator level in dB,
                     ' 20·log10(Generator), plus the signal's column-4 value. For example, IEC =
                     ' -20, Generator = 0.5 and column 4 = 0 give 20 - 4.7 - 6.02 = 9.28. A
@@ -124,19 +127,22 @@ Partial Public Class Form1
                 End If
                 If File.Exists(ProcessSignal) Then
                     FileOpen(5, ProcessSignal, OpenMode.Input)
-                    LineContents = LineInput(5)
-                    If LineContents = "UPV_1GA62_SCL" Then
+                    Try
                         LineContents = LineInput(5)
-                        IEC = Val(LineContents)
-                        LineContents = LineInput(5)
-                        Gain = Val(LineContents)
-                    Else
-                        MeasureBox.Hide()
-                        ProcessErrorMessage(ProgramStep, "Invalid content in file" & vbNewLine & "'" & ProcessSignal _
-                                            & "'", String.Empty, "Error")
-                        ErrorFlag = False
-                    End If
-                    FileClose(5)
+                        If LineContents = "UPV_1GA62_SCL" Then
+                            LineContents = LineInput(5)
+                            IEC = Val(LineContents)
+                            LineContents = LineInput(5)
+                            Gain = Val(LineContents)
+                        Else
+                            MeasureBox.Hide()
+                            ProcessErrorMessage(ProgramStep, "Invalid content in file" & vbNewLine & "'" & ProcessSignal _
+                                                & "'", String.Empty, "Error")
+                            ErrorFlag = False
+                        End If
+                    Finally
+                        FileClose(5)
+                    End Try
                     ' The electrical path has no generator term: Offset = -IEC - 22.14 + column 4.
                     ' For example, IEC = -10 and column 4 = 3 give 10 - 22.14 + 3 = -9.14.
                     Offset = -IEC - 22.14 + SignalDataGrid.Item(SignalTableRow, 4)
@@ -145,6 +151,10 @@ Partial Public Class Form1
                     ProcessErrorMessage(ProgramStep, "File '" & ProcessSignal & "' missing.", String.Empty, "Error")
                     ErrorFlag = False
                 End If
+            End If
+            If Not ErrorFlag Then
+                CloseUpx()
+                Return False
             End If
             ' Direction, NewRows and Break are passed ByRef. Callers read them after this call to
             ' build statistics and to detect a user break. EqualizedWav is empty in the electrical
@@ -604,7 +614,7 @@ Partial Public Class Form1
         Dim ResultsView As DataView = XMLData.DefaultViewManager.CreateDataView(XMLData.Tables.Item("Result"))
         Dim Position As Integer
         Dim Index As Integer
-        Dim DeleteRows() As Integer
+        Dim DeleteRows() As Integer = {}
         Try
             If XMLData.Tables.Item("Statistics").Rows.Count > 0 Then
                 ResultsView.Sort = "AverageIdentifier"
