@@ -314,18 +314,20 @@ Public Class MeasurementFunctions
                     PrintLine(3, "UPV_1GA62_SCL")
                     ' With the "#.######" format, zero is written as an empty line and 0.5 as
                     ' ".5". Val reads both back as the same values.
-                    PrintLine(3, ActiveLevelResult.ToString("#.######"))
-                    PrintLine(3, SmoothingValue.ToString("#.######"))
+                    PrintLine(3, ActiveLevelResult.ToString("#.######", System.Globalization.CultureInfo.InvariantCulture))
+                    PrintLine(3, SmoothingValue.ToString("#.######", System.Globalization.CultureInfo.InvariantCulture))
                     FileClose(3)
                     CalibrateSignal = True
                 Else
                     MessageBox.Show("Could not calculate active speech level.", "Add Signal", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
                 reader.CloseFile()
+                FilesOpen = False
             End If
             ProgramMonitoring.MeasureBox.Hide()
         Catch ex As Exception
             ProgramMonitoring.MeasureBox.Hide()
+            If FilesOpen Then reader.CloseFile()
             ' FileClose without arguments closes every file opened with FileOpen, not just number
             ' 3.
             FileClose()
