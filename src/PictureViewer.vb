@@ -35,17 +35,25 @@ Public Class PictureViewer
                 Me.Close()
                 Exit Sub
             End If
-            ' An unreadable image throws here; the empty Catch leaves the window open at its
-            ' designer size with no picture.
+            ' An unreadable image throws here; the Catch shows a message and closes the
+            ' form.
             Dim Picture As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(_PictureFile)))
             ' The form size includes its frame; a 400x300 image gives a 430x340 window.
             Me.Width = Picture.Width + 30
             Me.Height = Picture.Height + 40
             PictureBox1.Image = Picture
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.Close()
         End Try
 
+    End Sub
+
+    Private Sub PictureViewer_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If PictureBox1.Image IsNot Nothing Then
+            PictureBox1.Image.Dispose()
+            PictureBox1.Image = Nothing
+        End If
     End Sub
 
 End Class
