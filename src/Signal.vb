@@ -108,7 +108,7 @@ Public Class Signal
                 _SignalFolder = FolderPathTextBox.Text
                 ' Three decimals plus an " s" suffix; Save turns this text back into a number with
                 ' Val.
-                LengthTextBox.Text = GetLength(.FileName).ToString("0.000 s")
+                LengthTextBox.Text = GetLength(.FileName).ToString("0.000 s", Globalization.CultureInfo.InvariantCulture)
             End If
         End With
     End Sub
@@ -164,6 +164,7 @@ Public Class Signal
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             DialogResult = DialogResult.Cancel
             Me.Close()
+            Exit Sub
         End Try
         DialogResult = DialogResult.OK
         Me.Close()
