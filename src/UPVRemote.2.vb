@@ -59,7 +59,7 @@ Public Class UPVRemote
                 End If
                 Counter += 1
             Loop Until Initiated Or Counter > 10000
-            _UPVConnected = True
+            _UPVConnected = Initiated
         Catch ex As Exception
             _UPVError = True
             _UPVErrorMessage = "Initialization of UPV remote control failed."
@@ -80,7 +80,7 @@ Public Class UPVRemote
         Do
             UPV.Write("SYST:ERR?")
             ErrorCode = UPV.Read()
-        Loop While ErrorCode.Substring(0, 1) <> "0"
+        Loop While ErrorCode <> String.Empty AndAlso Not ErrorCode.StartsWith("0")
     End Sub
 
     Public Shared Sub UPVCommand2(ByVal CommandString As String)
@@ -98,7 +98,7 @@ Public Class UPVRemote
                 ErrorString = UPV.Read()
             Loop Until ErrorString <> String.Empty Or Environment.TickCount > TimeOut
         Loop Until ErrorString <> String.Empty Or Counter > 3
-        If Counter > 3 Then
+        If ErrorString = String.Empty Then
             _UPVError = True
             _UPVErrorMessage = "TCP Connection Fail"
             Return
@@ -274,7 +274,7 @@ Public Class UPVRemote
                     End If
                 Loop Until QueryAnswer <> String.Empty Or Environment.TickCount > TimeOut
             Loop Until QueryAnswer <> String.Empty Or Counter > 3
-            If Counter > 3 Then
+            If QueryAnswer = String.Empty Then
                 _UPVError = True
                 _UPVErrorMessage = "TCP Connection Fail"
                 ' Returns Nothing on a connection failure. The Catch branch also ends with
@@ -291,7 +291,7 @@ Public Class UPVRemote
                     ErrorAnswer = UPV.Read()
                 Loop Until ErrorAnswer <> String.Empty Or Environment.TickCount > TimeOut
             Loop Until ErrorAnswer <> String.Empty Or Counter > 3
-            If Counter > 3 Then
+            If ErrorAnswer = String.Empty Then
                 _UPVError = True
                 _UPVErrorMessage = "TCP Connection Fail"
                 Return Nothing
