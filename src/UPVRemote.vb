@@ -101,7 +101,7 @@ Public Class ProgramMonitoring
         Do
             Threading.Thread.Sleep(50)
             Application.DoEvents()
-        Loop Until Environment.TickCount - StartTime > DelayTime
+        Loop Until (Environment.TickCount - StartTime + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
     ''' <summary>
@@ -213,7 +213,7 @@ Public Class ProgramMonitoring
         Dim StartTime As Long = Environment.TickCount
         Do
             Application.DoEvents()
-        Loop Until Environment.TickCount - StartTime > DelayTime
+        Loop Until (Environment.TickCount - StartTime + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
     ''' <summary>
@@ -231,6 +231,7 @@ Public Class ProgramMonitoring
             If EM.ShowDialog() = Windows.Forms.DialogResult.Abort Then
                 _BreakMeasurement = True
             End If
+            EM.Dispose()
             EM = Nothing
             UPVRemote.ResetUPVErrorInfo()
         End If
@@ -251,6 +252,7 @@ Public Class ProgramMonitoring
             If EM.ShowDialog() = Windows.Forms.DialogResult.Abort Then
                 _BreakMeasurement = True
             End If
+            EM.Dispose()
             EM = Nothing
         End If
         UPVRemote.ResetUPVErrorInfo()
