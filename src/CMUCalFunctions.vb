@@ -54,7 +54,7 @@ Public Class CMUCalFunctions
         TickTime = Environment.TickCount
         Do
             Application.DoEvents()
-        Loop Until (Environment.TickCount - TickTime) > DelayTime
+        Loop Until (Environment.TickCount - TickTime + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
     ''' <summary>
     ''' Nothing throws. An empty array gives 0 / 0 = Double.NaN, not the class NaN sentinel.

@@ -66,7 +66,7 @@ Public Class DelayMeasurementFunctions
         st = System.Environment.TickCount
         Do
             Application.DoEvents()
-        Loop While System.Environment.TickCount - st <= DelayTime
+        Loop While (System.Environment.TickCount - st + 4294967296L) Mod 4294967296L <= DelayTime
     End Sub
 #End Region
 #Region "Private Sub Sleep"
@@ -80,7 +80,7 @@ Public Class DelayMeasurementFunctions
         Do
             Thread.Sleep(50)
             Application.DoEvents()
-        Loop While System.Environment.TickCount - st <= DelayTime
+        Loop While (System.Environment.TickCount - st + 4294967296L) Mod 4294967296L <= DelayTime
     End Sub
 #End Region
 #Region "Private Function AbsoluteMaxima"

@@ -458,7 +458,7 @@ Partial Public Class Form1
             ' before Delay returns; the loop spins the CPU for the whole wait.
             Application.DoEvents()
 
-        Loop While (System.Environment.TickCount - Timer <= DelayTime)
+        Loop While ((System.Environment.TickCount - Timer + 4294967296L) Mod 4294967296L <= DelayTime)
 
     End Sub
 

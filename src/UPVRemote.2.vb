@@ -22,7 +22,7 @@ Public Class UPVRemote
         Do
             ' Busy loop: it keeps the UI responsive but uses a full core for the whole delay.
             System.Windows.Forms.Application.DoEvents()
-        Loop Until Environment.TickCount - Start > DelayTime
+        Loop Until (Environment.TickCount - Start + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
     'Verz√∂gerung******************************************************************************************************************
@@ -35,7 +35,7 @@ Public Class UPVRemote
             ' about 50 ms.
             Thread.Sleep(50)
             System.Windows.Forms.Application.DoEvents()
-        Loop Until Environment.TickCount - lngStartTime > DelayTime
+        Loop Until (Environment.TickCount - lngStartTime + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
     'Initialisieren und √∂ffnen***************************************************************************************************
