@@ -468,6 +468,8 @@ Public Class MeasurementFunctions
             ProcessErrorMessage("File equalization", "Exception " & ex.ToString, "File equalization not successful.", "Exception")
             FileClose()
             Return Success
+        Finally
+            FilterProcess.Dispose()
         End Try
     End Function
 
