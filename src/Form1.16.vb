@@ -116,6 +116,7 @@ Partial Public Class Form1
             If UPVErrorWindow.ShowDialog = System.Windows.Forms.DialogResult.Abort Then
                 Abort = True
             End If
+            UPVErrorWindow.Dispose()
             UPVErrorWindow = Nothing
             UPVRemote.ResetUPVErrorInfo()
         End If
@@ -137,6 +138,7 @@ Partial Public Class Form1
             If UPVErrorWindow.ShowDialog = System.Windows.Forms.DialogResult.Abort Then
                 Abort = True
             End If
+            UPVErrorWindow.Dispose()
             UPVErrorWindow = Nothing
             UPVRemote.ResetUPVErrorInfo()
         End If
