@@ -16,6 +16,9 @@ Partial Public Class Form1
     ''' file dialogs, so this attribute must stay on the entry point.
     ''' </summary>
     <STAThread()> Public Shared Sub Main()
+        ' Analyzer commands, the .cal files and Val all take a period as the decimal separator,
+        ' whatever the system's culture.
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         ' My.Forms.Form1 is the project's default instance, so any code that uses Form1 by name
         ' reaches this same window. The message loop, and with it the program, ends when this form
         ' closes.
