@@ -155,6 +155,9 @@ Public Class ResultsTests
                          For Each Id As String In {"A", "B", "C"}
                              ResultData.AddRows(Main, "Statistics", "Result", Id, 2)
                          Next
+                         ' With none of them checked, Clear Selected deletes nothing and reports no error.
+                         Main.ClearSelectedButton.PerformClick()
+                         Assert.Equal(3, Tables("Statistics").Rows.Count)
                          Main.MenuItem1.PerformClick()
                          Assert.All(Tables("Statistics").Rows.Cast(Of DataRow), Sub(Row) Assert.True(CBool(Row("Select"))))
                          Main.MenuItem2.PerformClick()
@@ -165,6 +168,7 @@ Public Class ResultsTests
                          Assert.Equal("C", Tables("Statistics").Rows(0)("AverageIdentifier"))
                          Assert.Equal(1L, Tables("Statistics").Rows(0)("No"))
                          Assert.Equal({"C", "C"}, Tables("Result").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("AverageIdentifier"))).ToArray())
+                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub
@@ -178,6 +182,8 @@ Public Class ResultsTests
                          For Each Id As String In {"A", "B", "C", "D"}
                              ResultData.AddRows(Main, "DelayStatistics", "DelayResult", Id, 2)
                          Next
+                         Main.DelayClearSelectedButton.PerformClick()
+                         Assert.Equal(4, Tables("DelayStatistics").Rows.Count)
                          Main.MenuItem28.PerformClick()
                          Main.MenuItem29.PerformClick()
                          Tables("DelayStatistics").Rows(3)("Select") = True
@@ -187,6 +193,7 @@ Public Class ResultsTests
                          Assert.Equal({"A", "C"}, Tables("DelayStatistics").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("AverageIdentifier"))).ToArray())
                          Assert.Equal({1L, 2L}, Tables("DelayStatistics").Rows.Cast(Of DataRow).Select(Function(Row) CLng(Row("No"))).ToArray())
                          Assert.Equal({"A", "A", "C", "C"}, Tables("DelayResult").Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("AverageIdentifier"))).ToArray())
+                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub

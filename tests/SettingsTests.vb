@@ -93,6 +93,23 @@ Public Class SettingsTests
                      End Sub)
     End Sub
 
+    ''' <summary>A setup.set of fewer lines, as an older version wrote it, still lets the saved results load.</summary>
+    <Fact>
+    Public Sub ASetupFileThatEndsEarlyStillBringsBackTheResults()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+                         AddRow(Main, "Statistics", "No", 1, "Signal", "speech", "AverageIdentifier", "run 1")
+                         AddRow(Main, "Result", "No", 1, "MOS", 3.5, "AverageIdentifier", "run 1")
+                         Main.CloseButton.PerformClick()
+                         Dim SetupFile As String = Path.Combine(WorkDir, "setup.set")
+                         File.WriteAllLines(SetupFile, File.ReadAllLines(SetupFile).Take(4))
+                         Main = ProgramForm.Start(WorkDir)
+                         Assert.Equal(3.5, Table(Main, "Result").Rows.Cast(Of DataRow).Single()("MOS"))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     ''' <summary>Cancel in the question keeps the values; OK empties the values and their boxes.</summary>
     <Fact>
     Public Sub ClearAllValuesEmptiesCalibrationValuesOnlyWhenConfirmed()

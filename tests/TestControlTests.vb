@@ -156,6 +156,29 @@ Public Class TestControlTests
                      End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A signal's .cal file that ends after its header, or has another header, stops that run with a
+    ''' message and no rows, and is left closed: once the file is gone, the next run makes it again.
+    ''' </summary>
+    <Fact>
+    Public Sub ABrokenCalFileStopsItsRunAndNotTheNextOne()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = StartWithSignals(1)
+                         Dim CalFile As String = Path.Combine(Directory.GetCurrentDirectory(), "alpha.cal")
+                         Dim Statistics As DataTable = ResultData.Data(Main).Tables("Statistics")
+                         For Each Lines As String() In {({"UPV_1GA62_SCL"}), ({"UPV_OTHER", "-20", "0"}), Nothing}
+                             If Lines Is Nothing Then File.Delete(CalFile) Else File.WriteAllLines(CalFile, Lines)
+                             Main.TabControl1.SelectedTab = Main.TabPage5
+                             Main.SignalDataGrid.CurrentRowIndex = 0
+                             Main.MarkedButton.PerformClick()
+                             Assert.Equal(If(Lines Is Nothing, 1, 0), Statistics.Rows.Count)
+                         Next
+                         Assert.Equal(2, UiThread.Messages.Count)
+                         Assert.StartsWith("Invalid content in file", UiThread.Messages(1))
+                         Main.Close()
+                     End Sub)
+    End Sub
+
     ''' <summary>Starts the program with alpha, beta, gamma in the list and gamma moved up before beta.</summary>
     Private Shared Function StartWithMovedList(Optional ByVal WorkDir As String = Nothing) As Form1
         Dim Main As Form1 = ProgramForm.Start(WorkDir)
@@ -196,6 +219,8 @@ Public Class TestControlTests
                          Dim Main As Form1 = StartWithMovedList()
                          Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
                          Main.MenuItem22.PerformClick()
+                         Main.MenuItem23.PerformClick()
+                         Assert.Equal({"alpha", "gamma", "beta"}, Names(Main))
                          Main.SignalDataGrid.Item(0, 1) = True
                          Main.MenuItem23.PerformClick()
                          Assert.Equal({"gamma", "beta"}, Names(Main))
