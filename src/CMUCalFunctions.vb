@@ -674,6 +674,7 @@ Public Class CMUCalFunctions
                 UPVError.CommandText = Command
                 UPVError.MessageText = UPVRemote.UPVErrorString
                 If UPVError.ShowDialog = DialogResult.Abort Then _BreakMeasurement = True
+                UPVError.Dispose()
                 UPVError = Nothing
             End If
         End If
@@ -694,6 +695,7 @@ Public Class CMUCalFunctions
                 UPVError.CommandText = Command
                 UPVError.MessageText = UPVRemote.UPVErrorString
                 If UPVError.ShowDialog = DialogResult.Abort Then _BreakMeasurement = True
+                UPVError.Dispose()
                 UPVError = Nothing
             End If
         End If

@@ -322,6 +322,7 @@ Public Class DelayMeasurementFunctions
                 If UPVErrorMessage.ShowDialog() = Windows.Forms.DialogResult.Abort Then
                     _BreakMeasurement = True
                 End If
+                UPVErrorMessage.Dispose()
                 UPVErrorMessage = Nothing
             End If
         End If
@@ -347,6 +348,7 @@ Public Class DelayMeasurementFunctions
                 If UPVErrorMessage.ShowDialog() = Windows.Forms.DialogResult.Abort Then
                     _BreakMeasurement = True
                 End If
+                UPVErrorMessage.Dispose()
                 UPVErrorMessage = Nothing
             End If
         End If
