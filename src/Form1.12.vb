@@ -259,6 +259,7 @@ Partial Public Class Form1
                                 Exit Sub
                             End If
                         End If
+                        FrmRepair.Dispose()
                         FrmRepair = Nothing
                     End If
                 End If
@@ -561,6 +562,7 @@ Partial Public Class Form1
                 End If
             End With
         End If
+        MyValueEntry.Dispose()
         MyValueEntry = Nothing
 
     End Sub
@@ -624,6 +626,7 @@ Partial Public Class Form1
                 End If
             End With
         End If
+        MyValueEntry.Dispose()
         MyValueEntry = Nothing
 
     End Sub
