@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Install step: the Debian packages the program needs, the CUPS PDF printer, the build, and the
-# program folder where the program looks for it (ApplicationFolder in Form1.16.vb: the
-# ProgramFiles special folder, empty under Mono, so the folder lies at the file system root).
+# program folder where the program looks for it (ApplicationFolder in
+# Form1.DelayRunsChecksAndCalibrations.vb: the ProgramFiles special folder, empty under Mono, so
+# the folder lies at the file system root).
 set -euo pipefail
 cd "$(dirname "$0")"
 if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v cupsd >/dev/null \

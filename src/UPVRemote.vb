@@ -1,316 +1,404 @@
-''' <summary>
-''' Both arrays start empty rather than Nothing, so Length can be read without a null check.
-''' </summary>
-Public Class Curve
-    Public Property XArray() As Double() = New Double() {}
-    Public Property YArray() As Double() = New Double() {}
-End Class
+Imports System.Threading
 
-''' <summary>
-''' All state is shared, so there is one status, one break flag and one measuring box per
-''' process.
-''' </summary>
-Public Class ProgramMonitoring
+Public Class UPVRemote
+    'Variablen
+    Shared UPV As New UPx.Application
+    Private Shared _UPVTimeout As Integer = 50000
+    Private Shared _UPVError As Boolean = False
+    Private Shared _UPVErrorMessage As String
+    Private Shared _UPVConnected As Boolean = False
+    Private Shared _EndSweep As Boolean = False
+    Private Shared _Overload As Boolean = False
+    Private Shared _Overload2 As Boolean = False
 
-#Region " declarations "
-
-    Public Const NaN As Double = 3.402823466385E+38
-
-#Region " enum statements "
-    Public Enum RANDescription
-        Undefined = 0
-        GSM = 1
-        WCDMA = 2
-        CDMA2000 = 3
-        VoLTE = 4
-    End Enum
-
-    Public Enum CodecBandwidth
-        Undefined = 0
-        Narrowband = 1
-        Wideband = 2
-        Superwideband = 3
-        Fullband = 4
-    End Enum
-
-    Public Enum Channels
-        Off = 0
-        Channel1 = 1
-        Channel2 = 2
-        Channel2is1 = 3
-        Channel1and2 = 4
-    End Enum
-
-    Public Enum CompletionCode
-        Idle = 0
-        Running = 1
-        ErrorOccurred = 2
-        Completed = 3
-        Aborted = 4
-        Timeout = 5
-        WaitingForTrigger = 6
-    End Enum
-
-    Public Enum PathDescription
-        Sending = 0
-        Receiving = 1
-        SendingAndReceiving = 2
-        NetworkLoop = 3
-        MobileLoop = 4
-        Sidetone = 5
-        BinauralDifference = 6
-    End Enum
-#End Region
-
-    Private Shared _CurrentStatus As CompletionCode = CompletionCode.Idle
-    Private Shared _WorkingDirectory As String
-    Private Shared WithEvents _MeasureBox As New PELLEVO.NetworkTest.Measuring
-    Private Shared _BreakMeasurement As Boolean = False
-
-    ''' <summary>
-    ''' Once set, the break flag stays set until EndMeasuring clears it, so every loop that
-    ''' polls BreakMeasurement stops.
-    ''' </summary>
-    Private Shared Sub _MeasureBox_BreakMeasurement() Handles _MeasureBox.BreakMeasurement
-        _BreakMeasurement = True
-        UPVRemote.EndSweep()
+    Public Sub New()
     End Sub
 
-    Private Shared _Progress As Integer
-    Private Shared _MaxProgress As Integer
+    'Verz√∂gerung******************************************************************************************************************
+    Private Shared Sub Delay(ByVal DelayTime As Long)
+        Dim Start As Long
 
-#End Region
-
-#Region " events "
-
-    Public Shared Event ErrorChanged(ByVal ErrorString As String)
-    Public Shared Event StatusChanged(ByVal StatusString As String)
-    Public Shared Event ProgressBarStateChanged(ByVal State As Double)
-    Public Shared Event TraceAppended(ByVal TraceString As String)
-
-#End Region
-
-#Region " methods "
-
-    ''' <summary>
-    ''' The loop runs at least once and checks only every 50 ms, so DelayTime 120 waits about
-    ''' 150 ms, and 0 still waits 50 ms.
-    ''' </summary>
-    Public Shared Sub Sleep(ByVal DelayTime As Long)
-        Dim StartTime As Long = Environment.TickCount
+        Start = Environment.TickCount
         Do
-            Threading.Thread.Sleep(50)
-            Application.DoEvents()
-        Loop Until (Environment.TickCount - StartTime + 4294967296L) Mod 4294967296L > DelayTime
+            ' Busy loop: it keeps the UI responsive but uses a full core for the whole delay.
+            System.Windows.Forms.Application.DoEvents()
+        Loop Until (Environment.TickCount - Start + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
-    ''' <summary>
-    ''' The sweep is stopped and the box hidden before the flag is cleared, so the next
-    ''' measurement starts unbroken.
-    ''' </summary>
-    Public Shared Sub EndMeasuring()
-        UPVRemote.EndSweep()
-        MeasureBox.Hide()
-        _BreakMeasurement = False
+    'Verz√∂gerung******************************************************************************************************************
+    Private Shared Sub Snooze(ByVal DelayTime As Long)
+        Dim lngStartTime As Long
+
+        lngStartTime = Environment.TickCount
+        Do
+            ' Sleeping 50 ms per pass keeps CPU use low. The delay is therefore only accurate to
+            ' about 50 ms.
+            Thread.Sleep(50)
+            System.Windows.Forms.Application.DoEvents()
+        Loop Until (Environment.TickCount - lngStartTime + 4294967296L) Mod 4294967296L > DelayTime
     End Sub
 
-    ''' <summary>
-    ''' Exceptions thrown by StatusChanged handlers are written to the trace instead of reaching
-    ''' the caller.
-    ''' </summary>
-    Public Shared Sub WriteStatus(ByVal MyStatus As CompletionCode)
+    'Initialisieren und √∂ffnen***************************************************************************************************
+    Public Shared Function InitiateUpx(ByVal Input As String) As Boolean
+        Dim ErrorAnswer As String = String.Empty
+        Dim Initiated As Boolean = False
+        Dim Counter As Integer = 0
+        Dim ErrorValue As String
         Try
-            _CurrentStatus = MyStatus
-            Select Case MyStatus
-                Case CompletionCode.Aborted
-                    RaiseEvent StatusChanged("Aborted")
+            'Abbrechen wenn Verbindung schon besteht
+            If _UPVConnected Then Return True
 
-                Case CompletionCode.Completed
-                    RaiseEvent StatusChanged("Completed")
-
-                Case CompletionCode.ErrorOccurred
-                    RaiseEvent StatusChanged("Error")
-
-                Case CompletionCode.Idle
-                    RaiseEvent StatusChanged("Idle")
-
-                Case CompletionCode.Running
-                    RaiseEvent StatusChanged("Running")
-
-                Case CompletionCode.Timeout
-                    RaiseEvent StatusChanged("Timeout")
-
-                Case CompletionCode.WaitingForTrigger
-                    RaiseEvent StatusChanged("Waiting for trigger")
-            End Select
-            Application.DoEvents()
+            UPV.InitTCP(Input)
+            UPV.Timeout = _UPVTimeout
+            'Warten bis System ready ist
+            Do
+                UPV.Write("SYST:ERR?")
+                ErrorValue = UPV.Read()
+                If ErrorValue.StartsWith("0") Then
+                    Initiated = True
+                End If
+                Counter += 1
+            Loop Until Initiated Or Counter > 10000
+            _UPVConnected = Initiated
         Catch ex As Exception
-            AppendTrace(ex.ToString)
+            _UPVError = True
+            _UPVErrorMessage = "Initialization of UPV remote control failed."
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' The file is closed before the event is raised, so a handler can log again through file
-    ''' number 11.
-    ''' </summary>
-    Public Shared Sub AppendTrace(ByVal Message As String)
-        'Opens the file if it exists or creates a new file if it does not.
-        FileOpen(11, WorkingDirectory & "\Trace.log", OpenMode.Append)
-
-        'Writes the value of the variable (Message) to the file. 
-        PrintLine(11, Message)
-
-        'Closes the file 
-        FileClose(11)
-        RaiseEvent TraceAppended(Message)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
-    ''' Only the message goes to TraceAppended; the connection and the tab appear only in
-    ''' SCPI.log.
-    ''' </summary>
-    Public Shared Sub logScpiCommand(ByVal Connection As String, ByVal Message As String)
-        FileOpen(11, WorkingDirectory & "\SCPI.log", OpenMode.Append)
-        PrintLine(11, Connection & vbTab & Message)
-        FileClose(11)
-        RaiseEvent TraceAppended(Message)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
-    ''' The modal message box blocks the caller until OK is pressed, after the box is hidden and
-    ''' the trace is written.
-    ''' </summary>
-    Public Shared Sub ProcessErrorMessage(ByVal Caption As String, ByVal MessageText1 As String, ByVal MessageText2 As String, ByVal StatusText As String)
-        MeasureBox.Hide()
-        RaiseEvent ErrorChanged(StatusText)
-        Application.DoEvents()
-        AppendTrace("Error occurred: " & MessageText1)
-        MessageBox.Show(MessageText1 & vbCrLf & MessageText2, Caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-    End Sub
-
-    Public Shared Sub ChangeError(ByVal StatusText As String)
-        RaiseEvent ErrorChanged(StatusText)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
-    ''' Values outside 0 to 100 are dropped, not clamped; 100.5 raises no event.
-    ''' </summary>
-    Public Shared Sub UpdateProgressBar(ByVal Value As Double)
-        If Value >= 0 And Value <= 100 Then
-            RaiseEvent ProgressBarStateChanged(Value)
-            Application.DoEvents()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Unlike Sleep, this loop does not pause between DoEvents calls, so it keeps the CPU busy
-    ''' for the whole delay.
-    ''' </summary>
-    Public Shared Sub Delay(ByVal DelayTime As Long)
-        Dim StartTime As Long = Environment.TickCount
-        Do
-            Application.DoEvents()
-        Loop Until (Environment.TickCount - StartTime + 4294967296L) Mod 4294967296L > DelayTime
-    End Sub
-
-    ''' <summary>
-    ''' Only Abort in the error dialog sets the break flag; any other result continues. Error
-    ''' info is reset only after an error.
-    ''' </summary>
-    Public Shared Sub UPVCommand(ByVal Command As String)
-        UPVRemote.UPVCommand2(Command)
-        Application.DoEvents()
-        If UPVRemote.UPVError = True Then
-            ChangeError("UPV Error")
-            Dim EM As New UPVErrorMessage
-            EM.CommandText = Command
-            EM.MessageText = UPVRemote.UPVErrorString
-            If EM.ShowDialog() = Windows.Forms.DialogResult.Abort Then
-                _BreakMeasurement = True
-            End If
-            EM.Dispose()
-            EM = Nothing
-            UPVRemote.ResetUPVErrorInfo()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' The reply is returned even after an error, so callers must check BreakMeasurement. Error
-    ''' info is reset on every call.
-    ''' </summary>
-    Public Shared Function UPVQuery(ByVal Command As String) As String
-        Dim RetVal As String = UPVRemote.UPVQuery2(Command)
-        Application.DoEvents()
-        If UPVRemote.UPVError = True Then
-            ChangeError("UPV Error")
-            Dim EM As New UPVErrorMessage
-            EM.CommandText = Command
-            EM.MessageText = UPVRemote.UPVErrorString
-            If EM.ShowDialog() = Windows.Forms.DialogResult.Abort Then
-                _BreakMeasurement = True
-            End If
-            EM.Dispose()
-            EM = Nothing
-        End If
-        UPVRemote.ResetUPVErrorInfo()
-        Return RetVal
+        Return Initiated
     End Function
 
-#End Region
+    'Verbindung schliessen*******************************************************************************************************
+    Public Shared Sub CloseUpx()
+        UPV.Close()
+        Delay(200)
+        _UPVConnected = False
+    End Sub
 
-#Region " properties "
+    'Error Queue clearen*********************************************************************************************************
+    Public Shared Sub ClearErrorQueue()
+        Dim ErrorCode As String
+        Do
+            UPV.Write("SYST:ERR?")
+            ErrorCode = UPV.Read()
+        Loop While ErrorCode <> String.Empty AndAlso Not ErrorCode.StartsWith("0")
+    End Sub
 
-    Public Shared Property WorkingDirectory() As String
-        Get
-            Return _WorkingDirectory
-        End Get
-        Set(ByVal Value As String)
-            _WorkingDirectory = Value
-        End Set
-    End Property
+    Public Shared Sub UPVCommand2(ByVal CommandString As String)
+        Dim Counter As Integer = 0
+        Dim TimeOut As Long
+        Dim ErrorString As String
+        UPV.Write(CommandString)
 
-    Public Shared ReadOnly Property MeasureBox() As Measuring
-        Get
-            Return _MeasureBox
-        End Get
-    End Property
+        ' Up to four attempts, each waiting up to _UPVTimeout + 1000 ticks for a non-empty reply.
+        Do
+            Counter += 1
+            TimeOut = Environment.TickCount + _UPVTimeout + 1000
+            UPV.Write("Syst:Err?")
+            Do
+                ErrorString = UPV.Read()
+            Loop Until ErrorString <> String.Empty Or Environment.TickCount > TimeOut
+        Loop Until ErrorString <> String.Empty Or Counter > 3
+        If ErrorString = String.Empty Then
+            _UPVError = True
+            _UPVErrorMessage = "TCP Connection Fail"
+            Return
+        End If
+        ' Either a leading "0" or a quoted "No error" text counts as success.
+        If Not (ErrorString.StartsWith("0") Or ErrorString.EndsWith("""No error""")) Then
+            _UPVError = True
+            _UPVErrorMessage = ErrorString
+        End If
+    End Sub
 
-    Public Shared ReadOnly Property BreakMeasurement() As Boolean
-        Get
-            Return _BreakMeasurement
-        End Get
-    End Property
+    Public Shared Sub UPVStartSingle()
+        Dim ErrorString, int As String
+        Dim lastint As Integer = 24
+        ' Cleared here so that a stop requested for an earlier run does not end this one at once.
+        _EndSweep = False
+
+        UPV.Write("*CLS")
+        UPV.Write("INIT:CONT OFF")
+
+        Do
+            Snooze(200)
+            ' int starts as Nothing, which VB treats as equal to an empty string, so lastint keeps
+            ' 24 on the first pass.
+            If int <> String.Empty Then lastint = Val(int)
+            UPV.Write("STAT:OPER:COND?")
+            int = UPV.Read()
+        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+
+        UPV.Write("Syst:Err?")
+        Do
+            ErrorString = UPV.Read()
+        Loop Until ErrorString <> String.Empty
+        If Not ErrorString.StartsWith("0") Then
+            _UPVError = True
+            _UPVErrorMessage = ErrorString
+        End If
+
+
+    End Sub
 
     ''' <summary>
-    ''' Progress and MaxProgress are plain stored values; setting them raises no
-    ''' ProgressBarStateChanged event.
+    ''' Unlike the start methods, this neither clears status nor resets _EndSweep, so a stop that is
+    ''' already pending ends the wait.
     ''' </summary>
-    Public Shared Property Progress() As Integer
-        Set(ByVal Value As Integer)
-            _Progress = Value
-        End Set
+    Public Shared Sub UPVWaitForTermination()
+        Dim ErrorString As String
+        Dim int As String = String.Empty
+        Dim lastint As Integer = 24
+
+        Do
+            Snooze(200)
+            If int <> String.Empty Then lastint = Val(int)
+            UPV.Write("STAT:OPER:COND?")
+            int = UPV.Read()
+        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+
+        UPV.Write("Syst:Err?")
+        Do
+            ErrorString = UPV.Read()
+        Loop Until ErrorString <> String.Empty
+
+        ' Only this wait logs the error reply.
+        ProgramMonitoring.logScpiCommand("<- UPV ", "Err = " & ErrorString)
+        If Not ErrorString.StartsWith("0") Then
+            _UPVError = True
+            _UPVErrorMessage = ErrorString
+        End If
+    End Sub
+
+    Public Shared Sub UPVStartPlayMeas()
+        Dim ErrorString As String
+        Dim int, resulta As String
+        Dim resultai As Integer
+        int = String.Empty
+        Dim lastint As Integer = 24
+        _EndSweep = False
+
+        UPV.Write("*CLS")
+        UPV.Write("*ESE 1")
+        UPV.Write("STAT:OPER:NTR 0")
+        UPV.Write("STAT:OPER:PTR 60")
+        ' Reading a SCPI event register clears it, so events from before the start are not counted
+        ' as an overload.
+        UPV.Write("STAT:XQUE:EVEN?")
+        resulta = UPV.Read()
+        UPV.Write("INIT:CONT RST;*OPC")
+
+        Do
+            Snooze(200)
+            If int <> String.Empty Then lastint = Val(int)
+            UPV.Write("STAT:OPER:COND?")
+            int = UPV.Read()
+            UPV.Write("STAT:XQUE:COND?")
+            resulta = UPV.Read()
+            UPV.Write("STAT:XQUE:EVEN?")
+            resulta = UPV.Read()
+            ' Event bits are ORed in, so an overload seen on any poll stays latched until the
+            ' method is called again. Example: readings 4 then 8 give 12 (&HC), which sets
+            ' _Overload.
+            resultai = resultai Or Val(resulta)
+            _Overload = ((resultai And &HC) = &HC)
+            _Overload2 = ((resultai And &H30) = &H30)
+        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep Or _Overload Or _Overload2
+
+        ' The loop may end before the instrument has finished, so the measurement is stopped
+        ' explicitly.
+        If _Overload Or _Overload2 Or _EndSweep Then
+            UPV.Write("INIT:FORCE STOP")
+        End If
+
+        UPV.Write("Syst:Err?")
+        Do
+            ErrorString = UPV.Read()
+        Loop Until ErrorString <> String.Empty
+
+        If Not ErrorString.StartsWith("0") Then
+            _UPVError = True
+            _UPVErrorMessage = ErrorString
+        End If
+        Snooze(200)
+
+    End Sub
+
+    Public Shared Sub UPVStartRestart()
+        Dim ErrorString As String
+        Dim int As String
+        Dim lastint As Integer = 24
+        _EndSweep = False
+
+        UPV.Write("*CLS")
+        UPV.Write("*ESE 1")
+        UPV.Write("INIT:CONT RST;*OPC")
+        Do
+            Snooze(200)
+            If int <> String.Empty Then lastint = Val(int)
+            UPV.Write("STAT:OPER:COND?")
+            int = UPV.Read()
+        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+
+        UPV.Write("Syst:Err?")
+        Do
+            ErrorString = UPV.Read()
+        Loop Until ErrorString <> String.Empty
+
+        If Not ErrorString.StartsWith("0") Then
+            _UPVError = True
+            _UPVErrorMessage = ErrorString
+        End If
+
+
+    End Sub
+
+    'UPV-Query*******************************************************************************************************************
+    Public Shared Function UPVQuery2(ByVal QueryString As String) As String
+        Dim QueryAnswer As String
+        Dim ErrorAnswer As String
+        Dim Counter As Integer = 0
+        Dim TimeOut As Long
+
+        Try
+            Do
+                Counter += 1
+                TimeOut = Environment.TickCount + _UPVTimeout + 1000
+                UPV.Write(QueryString)
+                Delay(50)
+                Do
+                    QueryAnswer = UPV.Read()
+                    ' An empty read sends the query again, so the instrument may receive it
+                    ' several times.
+                    If QueryAnswer = String.Empty Then
+                        UPV.Write(QueryString)
+                    End If
+                Loop Until QueryAnswer <> String.Empty Or Environment.TickCount > TimeOut
+            Loop Until QueryAnswer <> String.Empty Or Counter > 3
+            If QueryAnswer = String.Empty Then
+                _UPVError = True
+                _UPVErrorMessage = "TCP Connection Fail"
+                ' Returns Nothing on a connection failure. The Catch branch also ends with
+                ' Nothing, because nothing is returned there.
+                Return Nothing
+            End If
+
+            Counter = 0
+            Do
+                Counter += 1
+                TimeOut = Environment.TickCount + _UPVTimeout + 1000
+                UPV.Write("Syst:Err?")
+                Do
+                    ErrorAnswer = UPV.Read()
+                Loop Until ErrorAnswer <> String.Empty Or Environment.TickCount > TimeOut
+            Loop Until ErrorAnswer <> String.Empty Or Counter > 3
+            If ErrorAnswer = String.Empty Then
+                _UPVError = True
+                _UPVErrorMessage = "TCP Connection Fail"
+                Return Nothing
+            End If
+
+            If Not ErrorAnswer.StartsWith("0") Then
+                _UPVError = True
+                _UPVErrorMessage = ErrorAnswer
+            End If
+
+            Return QueryAnswer
+
+        Catch ex As Exception
+            _UPVError = True
+            _UPVErrorMessage = "UPV query error"
+        End Try
+    End Function
+
+    Public Shared Function UPVRealQuery(ByVal QueryString As String, ByVal Count As Integer) As Single()
+        Dim ErrorAnswer As String
+        Dim i As Integer
+        Dim Result As String
+        ' Count only sizes the array that is returned after an exception. On success, the array is
+        ' resized to the number of comma-separated fields.
+        Dim Values(Count - 1) As Single
+        Try
+            UPV.Write(QueryString)
+            Delay(50)
+            Result = UPV.Read()
+
+            UPV.Write("Syst:Err?")
+            Do
+                ErrorAnswer = UPV.Read()
+            Loop Until ErrorAnswer <> String.Empty
+
+            If Not ErrorAnswer.StartsWith("0") Then
+                _UPVError = True
+                _UPVErrorMessage = ErrorAnswer
+            End If
+
+            Dim Result2() As String = Result.Split(CChar(","))
+            ReDim Values(Result2.Length - 1)
+            For i = 0 To Result2.Length - 1
+                ' Val turns a non-numeric field into 0. Example: "1.5,abc,-3" gives {1.5, 0, -3}.
+                Values(i) = CSng(Val(Result2(i)))
+            Next
+            Return Values
+        Catch ex As Exception
+            _UPVError = True
+            _UPVErrorMessage = "UPVRealQuery Error"
+            Return Values
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' This is the only place the error state is cleared. Every other method only sets it, so a
+    ''' later success leaves an earlier error visible.
+    ''' </summary>
+    Public Shared Sub ResetUPVErrorInfo()
+        _UPVError = False
+        _UPVErrorMessage = String.Empty
+    End Sub
+
+    ''' <summary>
+    ''' The wait loops pump Windows messages, so a UI handler can call this during a measurement.
+    ''' The loops then exit at their next check.
+    ''' </summary>
+    Public Shared Sub EndSweep()
+        If _UPVConnected Then UPV.Write("INIT:FORCE STOP")
+        _EndSweep = True
+    End Sub
+
+    ''' <summary>
+    ''' Sends the command without checking the error queue.
+    ''' </summary>
+    Public Shared Sub UPVWrite(ByVal Command As String)
+        UPV.Write(Command)
+    End Sub
+
+    Public Shared ReadOnly Property UPVError() As Boolean
         Get
-            Return _Progress
+            Return _UPVError
         End Get
     End Property
 
-    Public Shared Property MaxProgress() As Integer
-        Set(ByVal Value As Integer)
-            _MaxProgress = Value
-        End Set
+    Public Shared ReadOnly Property UPVErrorString() As String
         Get
-            Return _MaxProgress
+            Return _UPVErrorMessage
         End Get
     End Property
 
-#End Region
+    Public Shared ReadOnly Property UPVConnected() As Boolean
+        Get
+            Return _UPVConnected
+        End Get
+    End Property
 
-End Class
+    Public Shared ReadOnly Property Overload() As Boolean
+        Get
+            Return _Overload
+        End Get
+    End Property
 
-Public Class AbortException
-    Inherits System.Exception
+    Public Shared ReadOnly Property Overload2() As Boolean
+        Get
+            Return _Overload2
+        End Get
+    End Property
 
 End Class
