@@ -865,7 +865,6 @@ Public Class CMUCalFunctions
         Dim LevelDiff As Double
         Dim MinSens As Double = 10 ^ 9
         Dim StabilizedFlag As Boolean = False
-        Dim BigAverage As Double
         Dim EncCalValue As Double = NaN
         Dim Sensitivity As Double = -40
         Dim CheckFlag As Boolean
@@ -937,16 +936,16 @@ Public Class CMUCalFunctions
                             If _BreakMeasurement Then EndMeasuring() : Return NaN
                             DataString = UPVQuery("SENS:DATA2?")    'get previous voltage value
                             RetValue(Counter) = Val(DataString)
-                            BigAverage = -1000                      'Find max
+                            MaxValue = -1000                        'Find max
                             MinValue = 1000                         'Find min
                             Average = 0                             'start average calc
                             For DataValue = 0 To 9                  'for all values in array measure
-                                If RetValue(DataValue) > BigAverage Then BigAverage = RetValue(DataValue)    'differences between max and min
+                                If RetValue(DataValue) > MaxValue Then MaxValue = RetValue(DataValue)    'differences between max and min
                                 If RetValue(DataValue) < MinValue Then MinValue = RetValue(DataValue)
                                 Average = Average + RetValue(DataValue)
                             Next DataValue
                             Average = Average / 10                   'calc average of array
-                            StabilizedFlag = (BigAverage - MinValue) < 0.2 'set flag if difference less then 0.2 dB (for levels are stable)
+                            StabilizedFlag = (MaxValue - MinValue) < 0.2 'set flag if difference less then 0.2 dB (for levels are stable)
                         Loop Until (Environment.TickCount > StartTime + 10000) Or StabilizedFlag  'and test for timeout
                         ' Example: DecoderCalValue 0.5 gives a target of -6.02 - 13 = -19.02; an
                         ' average of -22 gives LevelDiff 2.98, so Sensitivity moves from -40 to
@@ -993,7 +992,6 @@ Public Class CMUCalFunctions
         Dim LevelDiff As Double
         Dim MinSens As Double = 10 ^ 9
         Dim StabilizedFlag As Boolean = False
-        Dim BigAverage As Double
         Dim EncCalValue As Double = NaN
         Dim Sensitivity As Double = -40
         Dim CheckFlag As Boolean
@@ -1052,16 +1050,16 @@ Public Class CMUCalFunctions
                             If _BreakMeasurement Then EndMeasuring() : Return NaN
                             RetValue(Counter) = Val(DataString)
 
-                            BigAverage = -1000                      'Find max
+                            MaxValue = -1000                        'Find max
                             MinValue = 1000                         'Find min
                             Average = 0                             'start average calc
                             For DataValue = 0 To 9                  'for all values in array measure
-                                If RetValue(DataValue) > BigAverage Then BigAverage = RetValue(DataValue)    'differences between max and min
+                                If RetValue(DataValue) > MaxValue Then MaxValue = RetValue(DataValue)    'differences between max and min
                                 If RetValue(DataValue) < MinValue Then MinValue = RetValue(DataValue)
                                 Average = Average + RetValue(DataValue)
                             Next DataValue
                             Average = Average / 10                   'calc average of array
-                            StabilizedFlag = (BigAverage - MinValue) < 0.2 'set flag if difference less then 0.2 dB (for levels are stable)
+                            StabilizedFlag = (MaxValue - MinValue) < 0.2 'set flag if difference less then 0.2 dB (for levels are stable)
                         Loop Until (Environment.TickCount > StartTime + 10000) Or StabilizedFlag  'and test for timeout
                         LevelDiff = 20 * Math.Log10(DecoderCalValue) - 13 - Average    'calculate difference between setup and measurement
                         Sensitivity = Sensitivity + LevelDiff               'and add to sensitivity
