@@ -111,8 +111,8 @@ Public Class UPVRemote
     End Sub
 
     Public Shared Sub UPVStartSingle()
-        Dim ErrorString, int As String
-        Dim lastint As Integer = 24
+        Dim ErrorString, Condition As String
+        Dim LastCondition As Integer = 24
         ' Cleared here so that a stop requested for an earlier run does not end this one at once.
         _EndSweep = False
 
@@ -121,12 +121,12 @@ Public Class UPVRemote
 
         Do
             Snooze(200)
-            ' int starts as Nothing, which VB treats as equal to an empty string, so lastint keeps
-            ' 24 on the first pass.
-            If int <> String.Empty Then lastint = Val(int)
+            ' Condition starts as Nothing, which VB treats as equal to an empty string, so
+            ' LastCondition keeps 24 on the first pass.
+            If Condition <> String.Empty Then LastCondition = Val(Condition)
             UPV.Write("STAT:OPER:COND?")
-            int = UPV.Read()
-        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+            Condition = UPV.Read()
+        Loop Until ((Val(Condition) And &H18) = 0 And (LastCondition And &H18) = 0) Or _EndSweep
 
         UPV.Write("Syst:Err?")
         Do
@@ -146,15 +146,15 @@ Public Class UPVRemote
     ''' </summary>
     Public Shared Sub UPVWaitForTermination()
         Dim ErrorString As String
-        Dim int As String = String.Empty
-        Dim lastint As Integer = 24
+        Dim Condition As String = String.Empty
+        Dim LastCondition As Integer = 24
 
         Do
             Snooze(200)
-            If int <> String.Empty Then lastint = Val(int)
+            If Condition <> String.Empty Then LastCondition = Val(Condition)
             UPV.Write("STAT:OPER:COND?")
-            int = UPV.Read()
-        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+            Condition = UPV.Read()
+        Loop Until ((Val(Condition) And &H18) = 0 And (LastCondition And &H18) = 0) Or _EndSweep
 
         UPV.Write("Syst:Err?")
         Do
@@ -171,10 +171,10 @@ Public Class UPVRemote
 
     Public Shared Sub UPVStartPlayMeas()
         Dim ErrorString As String
-        Dim int, resulta As String
-        Dim resultai As Integer
-        int = String.Empty
-        Dim lastint As Integer = 24
+        Dim Condition, EventReply As String
+        Dim LatchedEvents As Integer
+        Condition = String.Empty
+        Dim LastCondition As Integer = 24
         _EndSweep = False
 
         UPV.Write("*CLS")
@@ -184,25 +184,25 @@ Public Class UPVRemote
         ' Reading a SCPI event register clears it, so events from before the start are not counted
         ' as an overload.
         UPV.Write("STAT:XQUE:EVEN?")
-        resulta = UPV.Read()
+        EventReply = UPV.Read()
         UPV.Write("INIT:CONT RST;*OPC")
 
         Do
             Snooze(200)
-            If int <> String.Empty Then lastint = Val(int)
+            If Condition <> String.Empty Then LastCondition = Val(Condition)
             UPV.Write("STAT:OPER:COND?")
-            int = UPV.Read()
+            Condition = UPV.Read()
             UPV.Write("STAT:XQUE:COND?")
-            resulta = UPV.Read()
+            EventReply = UPV.Read()
             UPV.Write("STAT:XQUE:EVEN?")
-            resulta = UPV.Read()
+            EventReply = UPV.Read()
             ' Event bits are ORed in, so an overload seen on any poll stays latched until the
             ' method is called again. Example: readings 4 then 8 give 12 (&HC), which sets
             ' _Overload.
-            resultai = resultai Or Val(resulta)
-            _Overload = ((resultai And &HC) = &HC)
-            _Overload2 = ((resultai And &H30) = &H30)
-        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep Or _Overload Or _Overload2
+            LatchedEvents = LatchedEvents Or Val(EventReply)
+            _Overload = ((LatchedEvents And &HC) = &HC)
+            _Overload2 = ((LatchedEvents And &H30) = &H30)
+        Loop Until ((Val(Condition) And &H18) = 0 And (LastCondition And &H18) = 0) Or _EndSweep Or _Overload Or _Overload2
 
         ' The loop may end before the instrument has finished, so the measurement is stopped
         ' explicitly.
@@ -225,8 +225,8 @@ Public Class UPVRemote
 
     Public Shared Sub UPVStartRestart()
         Dim ErrorString As String
-        Dim int As String
-        Dim lastint As Integer = 24
+        Dim Condition As String
+        Dim LastCondition As Integer = 24
         _EndSweep = False
 
         UPV.Write("*CLS")
@@ -234,10 +234,10 @@ Public Class UPVRemote
         UPV.Write("INIT:CONT RST;*OPC")
         Do
             Snooze(200)
-            If int <> String.Empty Then lastint = Val(int)
+            If Condition <> String.Empty Then LastCondition = Val(Condition)
             UPV.Write("STAT:OPER:COND?")
-            int = UPV.Read()
-        Loop Until ((Val(int) And &H18) = 0 And (lastint And &H18) = 0) Or _EndSweep
+            Condition = UPV.Read()
+        Loop Until ((Val(Condition) And &H18) = 0 And (LastCondition And &H18) = 0) Or _EndSweep
 
         UPV.Write("Syst:Err?")
         Do
