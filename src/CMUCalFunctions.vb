@@ -49,12 +49,7 @@ Public Class CMUCalFunctions
     ''' run during the wait.
     ''' </summary>
     Private Sub Delay(ByVal DelayTime As Long)              'DelayTime in milliseconds
-        Dim TickTime As Long
-
-        TickTime = Environment.TickCount
-        Do
-            Application.DoEvents()
-        Loop Until (Environment.TickCount - TickTime + 4294967296L) Mod 4294967296L > DelayTime
+        ProgramMonitoring.Delay(DelayTime)
     End Sub
     ''' <summary>
     ''' Nothing throws. An empty array gives 0 / 0 = Double.NaN, not the class NaN sentinel.

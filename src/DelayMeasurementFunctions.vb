@@ -62,11 +62,7 @@ Public Class DelayMeasurementFunctions
     ''' Busy wait of DelayTime ms that pumps messages without sleeping.
     ''' </summary>
     Private Sub Delay(ByVal DelayTime As Long)
-        Dim st As Long
-        st = System.Environment.TickCount
-        Do
-            Application.DoEvents()
-        Loop While (System.Environment.TickCount - st + 4294967296L) Mod 4294967296L <= DelayTime
+        ProgramMonitoring.Delay(DelayTime)
     End Sub
 #End Region
 #Region "Private Sub Sleep"
@@ -75,12 +71,7 @@ Public Class DelayMeasurementFunctions
     ''' step.
     ''' </summary>
     Private Sub Sleep(ByVal DelayTime As Long)
-        Dim st As Long
-        st = System.Environment.TickCount
-        Do
-            Thread.Sleep(50)
-            Application.DoEvents()
-        Loop While (System.Environment.TickCount - st + 4294967296L) Mod 4294967296L <= DelayTime
+        ProgramMonitoring.Sleep(DelayTime)
     End Sub
 #End Region
 #Region "Private Function AbsoluteMaxima"

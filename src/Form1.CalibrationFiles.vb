@@ -449,18 +449,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Delay(ByVal DelayTime As Long)
-
-        Dim Timer As Long
-
-        Timer = System.Environment.TickCount
-        Do
-
-            ' DoEvents keeps the window responsive while waiting, so other event handlers can run
-            ' before Delay returns; the loop spins the CPU for the whole wait.
-            Application.DoEvents()
-
-        Loop While ((System.Environment.TickCount - Timer + 4294967296L) Mod 4294967296L <= DelayTime)
-
+        ProgramMonitoring.Delay(DelayTime)
     End Sub
 
     'Hilfsfunktionen zum Lesen und Schreiben von Strings

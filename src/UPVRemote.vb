@@ -16,26 +16,12 @@ Public Class UPVRemote
 
     'Verz√∂gerung******************************************************************************************************************
     Private Shared Sub Delay(ByVal DelayTime As Long)
-        Dim Start As Long
-
-        Start = Environment.TickCount
-        Do
-            ' Busy loop: it keeps the UI responsive but uses a full core for the whole delay.
-            System.Windows.Forms.Application.DoEvents()
-        Loop Until (Environment.TickCount - Start + 4294967296L) Mod 4294967296L > DelayTime
+        ProgramMonitoring.Delay(DelayTime)
     End Sub
 
     'Verz√∂gerung******************************************************************************************************************
     Private Shared Sub Snooze(ByVal DelayTime As Long)
-        Dim lngStartTime As Long
-
-        lngStartTime = Environment.TickCount
-        Do
-            ' Sleeping 50 ms per pass keeps CPU use low. The delay is therefore only accurate to
-            ' about 50 ms.
-            Thread.Sleep(50)
-            System.Windows.Forms.Application.DoEvents()
-        Loop Until (Environment.TickCount - lngStartTime + 4294967296L) Mod 4294967296L > DelayTime
+        ProgramMonitoring.Sleep(DelayTime)
     End Sub
 
     'Initialisieren und √∂ffnen***************************************************************************************************
