@@ -612,9 +612,9 @@ Partial Public Class Form1
             MenuItem40.Enabled = False
             MenuItem41.Enabled = False
             Dim ChildRows() As DataRow
-            ' The Statistics binding's position is the parent row, since in the child view the
+            ' The Statistics binding's current row is the parent row, since in the child view the
             ' grid's CurrentRowIndex is a child row. CurrentCell.RowNumber indexes its children.
-            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
+            ChildRows = CType(BindingContext(XMLData, "Statistics").Current, DataRowView).Row.GetChildRows(XMLData.Relations("StatisticsResult"))
             If ChildRows.Length = 0 Then
                 MenuItem27.Enabled = False
                 MenuItem45.Enabled = False
@@ -647,27 +647,28 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
-        Dim ChildRows() As DataRow
+        Dim ResultRow As DataRow
         Try
-            ChildRows = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position).GetChildRows(XMLData.Relations("StatisticsResult"))
+            ' The grid's current row as it is shown, in whatever order a column header sorted it.
+            ResultRow = CType(BindingContext(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember).Current, DataRowView).Row
             ' Any failure here, such as no current child row or a null DegradedFile, ends in the
             ' same generic message.
-            PlayFile(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")))
+            PlayFile(CStr(ResultRow("DegradedFile")))
         Catch ex As Exception
             MessageBox.Show("Unspecified error.", "Play Degraded File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub MenuItem45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
-        Dim ChildRows() As DataRow
+        Dim ResultRow As DataRow
         Dim StatisticsRow As DataRow
         Try
-            StatisticsRow = XMLData.Tables("Statistics").Rows(BindingContext(XMLData, "Statistics").Position)
-            ChildRows = StatisticsRow.GetChildRows(XMLData.Relations("StatisticsResult"))
+            ResultRow = CType(BindingContext(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember).Current, DataRowView).Row
+            StatisticsRow = ResultRow.GetParentRow(XMLData.Relations("StatisticsResult"))
             ' The reference is the file the row's run played (its Signal, e.g. "speech_eq1" for an
             ' acoustic run), in the folder of the signal that the statistics row names.
-            FT_Analysis(CStr(ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("DegradedFile")), WorkingDir & "\" & AnalysisSetupFile, _
-                        SignalList.Rows.Cast(Of DataRow).First(Function(Row) Row("Name").Equals(StatisticsRow("Signal")))("FolderPath") & "\" & ChildRows(ResultsDataGrid.CurrentCell.RowNumber)("Signal") & ".wav")
+            FT_Analysis(CStr(ResultRow("DegradedFile")), WorkingDir & "\" & AnalysisSetupFile, _
+                        SignalList.Rows.Cast(Of DataRow).First(Function(Row) Row("Name").Equals(StatisticsRow("Signal")))("FolderPath") & "\" & ResultRow("Signal") & ".wav")
         Catch ex As Exception
             MessageBox.Show("Unspecified error.", "Analyze Degraded File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -35,6 +35,17 @@ Public Class PlayAnalyzeTests
                           End Function
     End Sub
 
+    ''' <summary>Chooses Analyze and gives the text its dialog shows once the MOS is in.</summary>
+    Private Shared Function Analyze(ByVal Main As Form1) As String
+        Dim Shown As String = Nothing
+        Answer(Of Analysis)(Sub(Dialog)
+                                Shown = Dialog.Controls.OfType(Of TextBox).Single().Text
+                                If Shown.Contains("MOS") Then Dialog.DialogResult = DialogResult.OK
+                            End Sub)
+        Main.MenuItem45.PerformClick()
+        Return Shown
+    End Function
+
     <Fact>
     Public Sub ResultRowEnablesPlayWhichSendsTheFileAndTheVolume()
         UiThread.Run(Sub()
@@ -60,12 +71,7 @@ Public Class PlayAnalyzeTests
         UiThread.Run(Sub()
                          Dim DegradedFile As String = Nothing
                          Dim Main As Form1 = StartAtResult(DegradedFile)
-                         Dim Shown As String = Nothing
-                         Answer(Of Analysis)(Sub(Dialog)
-                                                 Shown = Dialog.Controls.OfType(Of TextBox).Single().Text
-                                                 If Shown.Contains("MOS") Then Dialog.DialogResult = DialogResult.OK
-                                             End Sub)
-                         Main.MenuItem45.PerformClick()
+                         Dim Shown As String = Analyze(Main)
                          Assert.Contains(DegradedFile, Shown)
                          ' Analysed against alpha, the signal of its run, not beta, played last.
                          Dim Run As DataRow = ResultData.Data(Main).Tables("Result").Rows(0)
@@ -89,6 +95,45 @@ Public Class PlayAnalyzeTests
                                            End Function
                          Main.MenuItem27.PerformClick()
                          Assert.Equal({"Command: MMEMory:LOAD:ARBitrary '" & DegradedFile & "'"}, Errors)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Play and Analyze take the result row that the grid shows where clicks on column headers
+    ''' have sorted the statistics rows and the result rows out of their table order.
+    ''' </summary>
+    <Fact>
+    Public Sub PlayAndAnalyzeTakeTheRowShownAfterAHeaderSortedTheRows()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = TestControlTests.StartWithSignals(2)
+                         Main.StoreCheckBox.Checked = True
+                         Main.DegradedFolderTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Degraded")
+                         Main.AllButton.PerformClick()
+                         ' Sorted by MOSAverage (column 7) and MOS (column 6), beta's statistics row and its
+                         ' second run come first.
+                         ResultData.Data(Main).Tables("Statistics").Select("Signal = 'beta'")(0)("MOSAverage") = 0
+                         Dim Run As DataRow = ResultData.Data(Main).Tables("Result").Select("Signal = 'beta'")(1)
+                         Run("MOS") = 0
+                         Main.TabControl1.SelectedIndex = 5
+                         UiThread.Wait(200)
+                         Dim Grid As DataGrid = Main.ResultsDataGrid
+                         Dim Cell As Rectangle = Grid.GetCellBounds(0, 7)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+                         ProgramForm.OpenFirstRowsChildren(Grid)
+                         Cell = Grid.GetCellBounds(0, 6)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+                         Dim Heard As String = Nothing
+                         Answer(Of VolumeControl)(Sub(Dialog)
+                                                      Heard = UPVRemote.UPVQuery2("MMEM:LOAD:ARB?")
+                                                      Dialog.DialogResult = DialogResult.OK
+                                                  End Sub)
+                         Main.MenuItem27.PerformClick()
+                         Assert.Equal("'" & CStr(Run("DegradedFile")) & "'", Heard)
+                         Dim Shown As String = Analyze(Main)
+                         Assert.Contains(CStr(Run("DegradedFile")), Shown)
+                         Assert.Empty(UiThread.Messages)
                          Main.Close()
                      End Sub)
     End Sub
