@@ -922,11 +922,11 @@ Public Class DelayMeasurementFunctions
             ' give CInt(54.6 - 0.5) = 54 points per group. With 300 or fewer points the factor is
             ' 0, and the division below then throws and ends in the Catch.
             CompressionFactor = CInt(XArray.Length / 300 - 0.5)
-            ReDim YValues(CInt(CInt(PointCount / CompressionFactor) - 0.5))
+            ReDim YValues(PointCount \ CompressionFactor - 1)
             ReDim XValues(YValues.Length - 1)
-            ' Each display point takes the largest magnitude in its group and that sample's time.
-            ' j starts at 1, so a group's first sample is not compared.
-            For i = 0 To YValues.Length - 3
+            ' Each display point but the last takes the largest magnitude in its group and that
+            ' sample's time. j starts at 1, so a group's first sample is not compared.
+            For i = 0 To YValues.Length - 2
                 YValues(i) = -10 ^ 20
                 For j = 1 To CompressionFactor - 1
                     LocalMaximum = Math.Abs(CorrResult(CompressionFactor * i + j))
@@ -1134,13 +1134,13 @@ Public Class DelayMeasurementFunctions
             Do
                 i += 1
             Loop Until CurveArray.XArray(i) > MinDelay Or i = CurveArray.XArray.Length - 1
-            ' S/N starts at 10 and is replaced by the ratio to each later peak whose height
-            ' exceeds MinDelay. With two peaks at most one ratio applies, otherwise 10 stays.
+            ' S/N starts at 10 and is replaced by the ratio to each later peak that lies beyond
+            ' MinDelay. With two peaks at most one ratio applies, otherwise 10 stays.
             If i < CurveArray.XArray.Length - 1 Then
                 Dim MaxSNCalibrationValue As Double = 10
                 SN = MaxSNCalibrationValue
                 For j = i + 1 To CurveArray.XArray.Length - 1
-                    If CurveArray.YArray(j) > MinDelay Then SN = CurveArray.YArray(i) / CurveArray.YArray(j)
+                    If CurveArray.XArray(j) > MinDelay Then SN = CurveArray.YArray(i) / CurveArray.YArray(j)
                 Next
             Else
                 SN = 1
