@@ -560,19 +560,20 @@ Partial Public Class Form1
         Dim ResultsView As DataView = XMLData.DefaultViewManager.CreateDataView(XMLData.Tables.Item("Result"))
         Dim Position As Integer
         Dim Index As Integer
+        Dim MarkedRow As DataRow
         If XMLData.Tables.Item("Statistics").Rows.Count > 0 Then
             ' DataView.Find requires Sort to be set to the key column, which is AverageIdentifier.
             ResultsView.Sort = "AverageIdentifier"
-            ' ResultsDataGrid.CurrentRowIndex is used directly as the index into the Statistics
-            ' table, so the grid order must match the table order.
-            Position = ResultsView.Find(XMLData.Tables.Item("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+            ' The grid's current row as it is shown, in whatever order a column header sorted it.
+            MarkedRow = CType(BindingContext(XMLData, "Statistics").Current, DataRowView).Row
+            Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             ' Find is repeated after each Delete because positions shift. Find returns -1 once no
             ' Result row with this identifier is left.
             While Position <> -1
                 ResultsView.Delete(Position)
-                Position = ResultsView.Find(XMLData.Tables.Item("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+                Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             End While
-            XMLData.Tables.Item("Statistics").Rows(ResultsDataGrid.CurrentRowIndex).Delete()
+            MarkedRow.Delete()
             ' The No column is renumbered consecutively from 1 after the removal.
             For Index = 0 To XMLData.Tables.Item("Statistics").Rows.Count - 1
                 XMLData.Tables.Item("Statistics").Rows(Index).Item("No") = Index + 1
@@ -587,16 +588,18 @@ Partial Public Class Form1
         Dim ResultsView As DataView = XMLData.DefaultViewManager.CreateDataView(XMLData.Tables.Item("DelayResult"))
         Dim Position As Integer
         Dim Index As Integer
+        Dim MarkedRow As DataRow
         If XMLData.Tables.Item("DelayStatistics").Rows.Count > 0 Then
             ResultsView.Sort = "AverageIdentifier"
-            ' This indexes DelayStatistics by DelayResultDataGrid.CurrentRowIndex, so that grid must
-            ' be showing the delay statistics for the right row to be cleared.
-            Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+            ' The delay statistics row that is current in the grid's parent view, in whatever order
+            ' a column header sorted it.
+            MarkedRow = CType(BindingContext(XMLData, "DelayStatistics").Current, DataRowView).Row
+            Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             While Position <> -1
                 ResultsView.Delete(Position)
-                Position = ResultsView.Find(XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Item("AverageIdentifier"))
+                Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             End While
-            XMLData.Tables.Item("DelayStatistics").Rows(DelayResultDataGrid.CurrentRowIndex).Delete()
+            MarkedRow.Delete()
             For Index = 0 To XMLData.Tables.Item("DelayStatistics").Rows.Count - 1
                 XMLData.Tables.Item("DelayStatistics").Rows(Index).Item("No") = Index + 1
             Next

@@ -198,4 +198,49 @@ Public Class ResultsTests
                      End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Adds the statistics rows A, B and C with a result row each, gives A the highest Column
+    ''' value, sorts the grid by a click on Column's header and marks the first row shown, B. Check
+    ''' Marked must then check B, and Clear Marked remove B with its result.
+    ''' </summary>
+    Private Shared Sub AssertMarkedActionsTakeB(ByVal Main As Form1, ByVal Tab As Integer, ByVal Grid As DataGrid, ByVal Statistics As String, ByVal Results As String, ByVal Column As String, ByVal CheckButton As Button, ByVal CheckTable As String, ByVal ClearButton As Button)
+        Dim Tables As DataTableCollection = ResultData.Data(Main).Tables
+        For Each Id As String In {"A", "B", "C"}
+            ResultData.AddRows(Main, Statistics, Results, Id, 1)
+        Next
+        Tables(Statistics).Rows(0)(Column) = 99
+        Main.TabControl1.SelectedIndex = Tab
+        UiThread.Wait(200)
+        Dim Cell As Rectangle = Grid.GetCellBounds(0, Tables(Statistics).Columns(Column).Ordinal)
+        ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+        ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
+        Dim Checked As String = Nothing
+        UiThread.Answer = Function(Dialog As Form)
+                              If Not TypeOf Dialog Is LimitCheck Then Return False
+                              Checked = String.Join(",", Tables(CheckTable).Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("AverageIdentifier"))))
+                              Dialog.DialogResult = DialogResult.OK
+                              Return True
+                          End Function
+        CheckButton.PerformClick()
+        Assert.Equal("B", Checked)
+        ClearButton.PerformClick()
+        For Each Table As String In {Statistics, Results}
+            Assert.Equal({"A", "C"}, Tables(Table).Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("AverageIdentifier"))).ToArray())
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MarkedActionsTakeTheRowShownInAGridSortedByAHeader()
+        UiThread.Run(Sub()
+                         Dim Main As Form1 = ProgramForm.Start()
+                         Dim WorkDir As String = CStr(ProgramForm.GetField(Main, "WorkingDir"))
+                         ProgramForm.SetField(Main, "MOSLimitFile", Path.Combine(WorkDir, "MOSLimits.txt"))
+                         ProgramForm.SetField(Main, "DelayLimitFile", Path.Combine(WorkDir, "DelayLimits.txt"))
+                         AssertMarkedActionsTakeB(Main, 5, Main.ResultsDataGrid, "Statistics", "Result", "MOSAverage", Main.MOSCheckMarkedButton, "MOSCheck", Main.ClearMarkedButton)
+                         AssertMarkedActionsTakeB(Main, 7, Main.DelayResultDataGrid, "DelayStatistics", "DelayResult", "DelayAverage", Main.DelayCheckMarkedButton, "DelayCheck", Main.DelayClearMarkedButton8)
+                         Assert.Empty(UiThread.Messages)
+                         Main.Close()
+                     End Sub)
+    End Sub
+
 End Class
