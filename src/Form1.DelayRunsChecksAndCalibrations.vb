@@ -165,7 +165,7 @@ Partial Public Class Form1
         Dim Selection(0) As Integer, MOSWindow As MOSLimitCheck
         Selection(0) = ResultsDataGrid.CurrentRowIndex
         ' The table index of the row the grid shows there, in whatever order a header sorted it.
-        If Selection(0) >= 0 Then Selection(0) = XMLData.Tables("Statistics").Rows.IndexOf(CType(BindingContext(XMLData, "Statistics").Current, DataRowView).Row)
+        If Selection(0) >= 0 Then Selection(0) = XMLData.Tables("Statistics").Rows.IndexOf(CurrentDataRow(XMLData, "Statistics"))
         MOSWindow = New MOSLimitCheck
         MOSWindow.IncludeComment = IncludeCommentCheckBox.Checked
         MOSWindow.CommentText = CommentText
@@ -270,7 +270,7 @@ Partial Public Class Form1
     Private Sub CheckMarkedDelayResult()
         Dim Selection(0) As Integer, DelayWindow As DelayLimitCheck
         Selection(0) = DelayResultDataGrid.CurrentRowIndex
-        If Selection(0) >= 0 Then Selection(0) = XMLData.Tables("DelayStatistics").Rows.IndexOf(CType(BindingContext(XMLData, "DelayStatistics").Current, DataRowView).Row)
+        If Selection(0) >= 0 Then Selection(0) = XMLData.Tables("DelayStatistics").Rows.IndexOf(CurrentDataRow(XMLData, "DelayStatistics"))
         DelayWindow = New DelayLimitCheck
         DelayWindow.IncludeComment = DelayCommentCheckBox.Checked
         DelayWindow.CommentText = CommentText

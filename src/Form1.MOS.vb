@@ -565,7 +565,7 @@ Partial Public Class Form1
             ' DataView.Find requires Sort to be set to the key column, which is AverageIdentifier.
             ResultsView.Sort = "AverageIdentifier"
             ' The grid's current row as it is shown, in whatever order a column header sorted it.
-            MarkedRow = CType(BindingContext(XMLData, "Statistics").Current, DataRowView).Row
+            MarkedRow = CurrentDataRow(XMLData, "Statistics")
             Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             ' Find is repeated after each Delete because positions shift. Find returns -1 once no
             ' Result row with this identifier is left.
@@ -593,7 +593,7 @@ Partial Public Class Form1
             ResultsView.Sort = "AverageIdentifier"
             ' The delay statistics row that is current in the grid's parent view, in whatever order
             ' a column header sorted it.
-            MarkedRow = CType(BindingContext(XMLData, "DelayStatistics").Current, DataRowView).Row
+            MarkedRow = CurrentDataRow(XMLData, "DelayStatistics")
             Position = ResultsView.Find(MarkedRow.Item("AverageIdentifier"))
             While Position <> -1
                 ResultsView.Delete(Position)

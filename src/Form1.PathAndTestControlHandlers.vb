@@ -614,7 +614,7 @@ Partial Public Class Form1
             Dim ChildRows() As DataRow
             ' The Statistics binding's current row is the parent row, since in the child view the
             ' grid's CurrentRowIndex is a child row. CurrentCell.RowNumber indexes its children.
-            ChildRows = CType(BindingContext(XMLData, "Statistics").Current, DataRowView).Row.GetChildRows(XMLData.Relations("StatisticsResult"))
+            ChildRows = CurrentDataRow(XMLData, "Statistics").GetChildRows(XMLData.Relations("StatisticsResult"))
             If ChildRows.Length = 0 Then
                 MenuItem27.Enabled = False
                 MenuItem45.Enabled = False
@@ -646,11 +646,19 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' The data row that is current in the binding of DataMember on DataSource: the row a grid
+    ''' shows marked there, in whatever order a column header sorted it.
+    ''' </summary>
+    Private Function CurrentDataRow(ByVal DataSource As Object, ByVal DataMember As String) As DataRow
+        Return CType(BindingContext(DataSource, DataMember).Current, DataRowView).Row
+    End Function
+
     Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         Dim ResultRow As DataRow
         Try
             ' The grid's current row as it is shown, in whatever order a column header sorted it.
-            ResultRow = CType(BindingContext(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember).Current, DataRowView).Row
+            ResultRow = CurrentDataRow(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember)
             ' Any failure here, such as no current child row or a null DegradedFile, ends in the
             ' same generic message.
             PlayFile(CStr(ResultRow("DegradedFile")))
@@ -663,7 +671,7 @@ Partial Public Class Form1
         Dim ResultRow As DataRow
         Dim StatisticsRow As DataRow
         Try
-            ResultRow = CType(BindingContext(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember).Current, DataRowView).Row
+            ResultRow = CurrentDataRow(ResultsDataGrid.DataSource, ResultsDataGrid.DataMember)
             StatisticsRow = ResultRow.GetParentRow(XMLData.Relations("StatisticsResult"))
             ' The reference is the file the row's run played (its Signal, e.g. "speech_eq1" for an
             ' acoustic run), in the folder of the signal that the statistics row names.

@@ -110,19 +110,18 @@ Public Class PlayAnalyzeTests
                          Main.StoreCheckBox.Checked = True
                          Main.DegradedFolderTextBox.Text = Path.Combine(Directory.GetCurrentDirectory(), "Degraded")
                          Main.AllButton.PerformClick()
-                         ' Sorted by MOSAverage (column 7) and MOS (column 6), beta's statistics row and its
-                         ' second run come first.
-                         ResultData.Data(Main).Tables("Statistics").Select("Signal = 'beta'")(0)("MOSAverage") = 0
-                         Dim Run As DataRow = ResultData.Data(Main).Tables("Result").Select("Signal = 'beta'")(1)
+                         ' Sorted by MOSAverage and MOS, beta's statistics row and its second run come first.
+                         Dim Tables As DataTableCollection = ResultData.Data(Main).Tables
+                         Tables("Statistics").Select("Signal = 'beta'")(0)("MOSAverage") = 0
+                         Dim Run As DataRow = Tables("Result").Select("Signal = 'beta'")(1)
                          Run("MOS") = 0
                          Main.TabControl1.SelectedIndex = 5
                          UiThread.Wait(200)
                          Dim Grid As DataGrid = Main.ResultsDataGrid
-                         Dim Cell As Rectangle = Grid.GetCellBounds(0, 7)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+                         ProgramForm.SortByHeader(Grid, Tables("Statistics").Columns("MOSAverage").Ordinal)
                          ProgramForm.OpenFirstRowsChildren(Grid)
-                         Cell = Grid.GetCellBounds(0, 6)
-                         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+                         ProgramForm.SortByHeader(Grid, Tables("Result").Columns("MOS").Ordinal)
+                         Dim Cell As Rectangle = Grid.GetCellBounds(0, 2)
                          ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
                          Dim Heard As String = Nothing
                          Answer(Of VolumeControl)(Sub(Dialog)

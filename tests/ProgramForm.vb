@@ -52,6 +52,12 @@ Public Module ProgramForm
         UiThread.Wait(100)
     End Sub
 
+    ''' <summary>Sorts the grid by Column as the user does, with a click on its header.</summary>
+    Public Sub SortByHeader(ByVal Grid As DataGrid, ByVal Column As Integer)
+        Dim Cell As Rectangle = Grid.GetCellBounds(0, Column)
+        ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+    End Sub
+
     ''' <summary>Opens the first row's child rows as the user does: a click on the "+" in its row header, one on the relation link under it.</summary>
     Public Sub OpenFirstRowsChildren(ByVal Grid As DataGrid)
         Dim Row As Rectangle = Grid.GetCellBounds(0, 0)

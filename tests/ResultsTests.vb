@@ -211,8 +211,8 @@ Public Class ResultsTests
         Tables(Statistics).Rows(0)(Column) = 99
         Main.TabControl1.SelectedIndex = Tab
         UiThread.Wait(200)
-        Dim Cell As Rectangle = Grid.GetCellBounds(0, Tables(Statistics).Columns(Column).Ordinal)
-        ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top - 5)
+        ProgramForm.SortByHeader(Grid, Tables(Statistics).Columns(Column).Ordinal)
+        Dim Cell As Rectangle = Grid.GetCellBounds(0, 0)
         ProgramForm.ClickGrid(Grid, Cell.Left + 5, Cell.Top + Cell.Height \ 2)
         Dim Checked As String = Nothing
         UiThread.Answer = Function(Dialog As Form)
